@@ -1,0 +1,54 @@
+Partial Class AutoWorks
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents DataGridViewFiles2 As System.Windows.Forms.DataGridView
+    Friend WithEvents TabPageProp As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridViewFiles3 As System.Windows.Forms.DataGridView
+    Friend WithEvents TabPageDrw As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridViewFiles5 As System.Windows.Forms.DataGridView
+    Friend WithEvents DGVComboList As System.Windows.Forms.ComboBox
+    Friend WithEvents TreeViewSubTree As System.Windows.Forms.TreeView
+    Friend WithEvents ShowSubTree As System.Windows.Forms.CheckBox
+    Friend WithEvents S_SuppressTree As System.Windows.Forms.CheckBox
+    Friend WithEvents Reg As System.Windows.Forms.Button
+    Friend WithEvents S_Suppress As System.Windows.Forms.CheckBox
+    Friend WithEvents Preview As System.Windows.Forms.PictureBox
+    Friend WithEvents SKLogo1 As System.Windows.Forms.PictureBox
+    Friend WithEvents LAB003007 As System.Windows.Forms.Label
+    Friend WithEvents Status As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004044 As System.Windows.Forms.Label
+    Friend WithEvents S_GetAllDim As System.Windows.Forms.CheckBox
+    Friend WithEvents S_NotDrivenDim As System.Windows.Forms.CheckBox
+    Friend WithEvents DimsProgressBar3 As System.Windows.Forms.ProgressBar
+    Friend WithEvents TabPagePara As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridViewFiles1 As System.Windows.Forms.DataGridView
+    Friend WithEvents LAB004019 As System.Windows.Forms.Label
+    Friend WithEvents LAB004018 As System.Windows.Forms.Label
+    Friend WithEvents S_ParaRow As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004025 As System.Windows.Forms.Label
+    Friend WithEvents LAB004024 As System.Windows.Forms.Label
+    Friend WithEvents S_DataStart As System.Windows.Forms.TextBox
+    Friend WithEvents ShowNewDim As System.Windows.Forms.CheckBox
+    Friend WithEvents S_TypeVale As System.Windows.Forms.TextBox
+    Friend WithEvents S_NotGetDim As System.Windows.Forms.CheckBox
+    Friend WithEvents LAB004038 As System.Windows.Forms.Label
+    Friend WithEvents S_ToolboxType As System.Windows.Forms.CheckBox
+    Friend WithEvents TabPageMain As System.Windows.Forms.TabPage
+    Friend WithEvents ProductPic As System.Windows.Forms.PictureBox
+    Friend WithEvents LAB001003 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxProd3 As System.Windows.Forms.ComboBox
+    Friend WithEvents LAB001002 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxProd2 As System.Windows.Forms.ComboBox
+    Friend WithEvents LAB001001 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxProd1 As System.Windows.Forms.ComboBox
+    Friend WithEvents TabControlProd As System.Windows.Forms.TabControl
+    Friend WithEvents TAB001002 As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridViewProd1 As System.Windows.Forms.DataGridView
+    Friend WithEvents TAB001003 As System.Windows.Forms.TabPage
+    Friend WithEvents DataGridViewProd2 As System.Windows.Forms.DataGridView
+    Friend WithEvents TAB001004 As System.Windows.Forms.TabPage
+    Friend WithEvents ProgressBarProp As System.Windows.Forms.ProgressBar
+    Friend WithEvents DataGridViewProd3 As System.Windows.Forms.DataGridView
+    Friend WithEvents TAB001005 As System.Windows.Forms.TabPage
+    Friend WithEvents ProgressBarDim As System.Windows.Forms.ProgressBar
+End Class

@@ -1,0 +1,65 @@
+Partial Class AutoWorks
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TSM001002 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabControlSet As System.Windows.Forms.TabControl
+    Friend WithEvents TAB004002 As System.Windows.Forms.TabPage
+    Friend WithEvents TAB004001 As System.Windows.Forms.TabPage
+    Friend WithEvents btnDelComProd As System.Windows.Forms.Button
+    Friend WithEvents LAB004011 As System.Windows.Forms.Label
+    Friend WithEvents S_ComName As System.Windows.Forms.ComboBox
+    Friend WithEvents LAB004010 As System.Windows.Forms.Label
+    Friend WithEvents LAB004008 As System.Windows.Forms.Label
+    Friend WithEvents S_TreeCount As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004013 As System.Windows.Forms.Label
+    Friend WithEvents S_DimCount As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004012 As System.Windows.Forms.Label
+    Friend WithEvents LAB004005 As System.Windows.Forms.Label
+    Friend WithEvents LAB004007 As System.Windows.Forms.Label
+    Friend WithEvents LAB004006 As System.Windows.Forms.Label
+    Friend WithEvents S_PrgPath As System.Windows.Forms.TextBox
+    Friend WithEvents btnBrowsePrg As System.Windows.Forms.Button
+    Friend WithEvents S_BomName As System.Windows.Forms.TextBox
+    Friend WithEvents btnBOM As System.Windows.Forms.Button
+    Friend WithEvents TabPageAsm As System.Windows.Forms.TabPage
+    Friend WithEvents TabControl3 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+    Friend WithEvents TreeViewAsm As System.Windows.Forms.TreeView
+    Friend WithEvents DataGridViewAsm As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewMate As System.Windows.Forms.DataGridView
+    Friend WithEvents btnAsmOption As System.Windows.Forms.Button
+    Friend WithEvents LAB002001 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxAsm As System.Windows.Forms.ComboBox
+    Friend WithEvents btnAsmPath As System.Windows.Forms.Button
+    Friend WithEvents TextAsmPath As System.Windows.Forms.TextBox
+    Friend WithEvents CMS_Mate As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TSM002001 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM002002 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS_Asm As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TSM102001 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM102002 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM102003 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PreviewAutoAsmPic As System.Windows.Forms.PictureBox
+    Friend WithEvents S_CS As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004047 As System.Windows.Forms.Label
+    Friend WithEvents LAB004051 As System.Windows.Forms.Label
+    Friend WithEvents S_Point As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004050 As System.Windows.Forms.Label
+    Friend WithEvents S_Axis As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004049 As System.Windows.Forms.Label
+    Friend WithEvents S_Plane As System.Windows.Forms.TextBox
+    Friend WithEvents LAB004048 As System.Windows.Forms.Label
+    Friend WithEvents TSM102004 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TSM102005 As System.Windows.Forms.ToolStripMenuItem
+
+    Friend WithEvents S_AutoOpenSW As System.Windows.Forms.CheckBox
+    Friend WithEvents SplitContainer1 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer2 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer3 As System.Windows.Forms.SplitContainer
+    Friend WithEvents SplitContainer4 As System.Windows.Forms.SplitContainer
+    Friend WithEvents S_NotUpdDrw As System.Windows.Forms.CheckBox
+    Friend WithEvents ToolStripMenuItem3 As ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItemM3 As ToolStripMenuItem
+    Friend WithEvents S_PrjPath As TextBox
+    Friend WithEvents LAB004004 As Label
+End Class
