@@ -426,16 +426,6 @@ Partial Public Class AutoWorks
         End Get
     End Property
 
-    ' Win32 API DllImport
-    <DllImport("user32.dll")> _
-    Private Shared Function GetDC(ByVal ptr As IntPtr) As IntPtr
-    End Function
-    <DllImport("gdi32.dll")> _
-    Private Shared Function GetDeviceCaps(ByVal hdc As IntPtr, ByVal nIndex As Integer) As Integer
-    End Function
-    <DllImport("user32.dll")> _
-    Private Shared Function ReleaseDC(ByVal hWnd As IntPtr, ByVal hDc As IntPtr) As IntPtr
-    End Function
 #End Region
 
 

@@ -10,7 +10,6 @@ Imports ADODB
 Partial Public Class AutoWorks
     Inherits System.Windows.Forms.Form
 
-    Private Declare Ansi Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
 
     Private Function GetValueList(ByVal row As Integer) As String()
         Dim Value() As String = Nothing
