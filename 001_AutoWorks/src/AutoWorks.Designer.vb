@@ -506,7 +506,6 @@ Partial Class AutoWorks
         '
         Me.TabPageMain.AutoScroll = True
         Me.TabPageMain.Controls.Add(Me.SplitContainer1)
-        Me.TabPageMain.ImageKey = "(无)"
         Me.TabPageMain.Location = New System.Drawing.Point(4, 22)
         Me.TabPageMain.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
         Me.TabPageMain.Name = "TabPageMain"
