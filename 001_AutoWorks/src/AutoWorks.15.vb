@@ -319,25 +319,7 @@ Partial Public Class AutoWorks
             End If
         End If
 
-        ' g_ProdPath is updated before validation, so it changes even when the save is rejected
-        ' further down.
-        g_ProdPath = S_ProdPath.Text
-
-        '处理路径的5种形式
-        If g_ProdPath = "" Then
-            ' An empty product path defaults to the 产品分类 folder under the startup path, or to
-            ' Products when that folder does not exist.
-            g_ProdPath = System.Windows.Forms.Application.StartupPath & "\产品分类"
-            If Dir(g_ProdPath, vbDirectory) = "" Then
-                g_ProdPath = System.Windows.Forms.Application.StartupPath & "\Products"
-            End If
-        ElseIf InStr(g_ProdPath, ":") = 0 Then
-            g_ProdPath = System.Windows.Forms.Application.StartupPath & "\" & g_ProdPath
-            If Strings.Right(g_ProdPath, 1) = "\" Then
-                g_ProdPath = GetLeftStr2(g_ProdPath, "\", 0)
-            End If
-        End If
-        g_ProdPath = Replace(g_ProdPath, "\\", "\")
+        SetProdPath()
 
         ' The trailing backslash is removed before the empty check, so "\" alone is also rejected
         ' as empty.
@@ -389,6 +371,28 @@ Partial Public Class AutoWorks
 
 
         SaveSettings()
+    End Sub
+
+    Private Sub SetProdPath()
+        ' g_ProdPath is updated before validation, so it changes even when the save is rejected
+        ' further down.
+        g_ProdPath = S_ProdPath.Text
+
+        '处理路径的5种形式
+        If g_ProdPath = "" Then
+            ' An empty product path defaults to the 产品分类 folder under the startup path, or to
+            ' Products when that folder does not exist.
+            g_ProdPath = System.Windows.Forms.Application.StartupPath & "\产品分类"
+            If Dir(g_ProdPath, vbDirectory) = "" Then
+                g_ProdPath = System.Windows.Forms.Application.StartupPath & "\Products"
+            End If
+        ElseIf InStr(g_ProdPath, ":") = 0 Then
+            g_ProdPath = System.Windows.Forms.Application.StartupPath & "\" & g_ProdPath
+            If Strings.Right(g_ProdPath, 1) = "\" Then
+                g_ProdPath = GetLeftStr2(g_ProdPath, "\", 0)
+            End If
+        End If
+        g_ProdPath = Replace(g_ProdPath, "\\", "\")
     End Sub
 
     Private Sub CreateFolders(ByVal path As String)

@@ -275,7 +275,7 @@ Partial Public Class AutoWorks
                 Exit Sub
             End If
             ' The trial entry can never be deleted.
-            If S_ComName.Text = "体验版（MelvoVia）" Then Exit Sub
+            If S_ComName.Text = "MelvoVia免费体验版" Then Exit Sub
             ' At least one company must remain after deletion.
             If S_ComName.Items.Count <= 1 Then
                 msgStr = "系统至少需要保留一组公司/产品数据。"
