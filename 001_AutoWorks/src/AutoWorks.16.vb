@@ -326,7 +326,7 @@ Partial Public Class AutoWorks
         End Try
     End Sub
 
-    Private Sub btnGetExcelPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnGetExcelPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetExcelPath.Click
         Try
             Dim FPath As String = S_ExcelPath.Text
             Dim F1 As String = Dir(FPath)

@@ -182,11 +182,14 @@ Public Module PublicVariables
     ''' <summary>
     ''' 查询 SQLite 数据库，dbFile 为空时用默认数据库；出错（如表不存在、文件不存在）返回 Nothing。
     ''' </summary>
-    Public Function QuerySQLite(ByVal sql As String, ByVal dbFile As String) As DataTable
+    Public Function QuerySQLite(ByVal sql As String, ByVal dbFile As String, ByVal ParamArray values() As Object) As DataTable
         Try
             Using cn As New SQLiteConnection(SQLiteSource(dbFile) & ";FailIfMissing=True")
                 Dim dt As New DataTable
                 Using da As New SQLiteDataAdapter(sql, cn)
+                    For i As Integer = 0 To UBound(values)
+                        da.SelectCommand.Parameters.AddWithValue("@p" & i, values(i))
+                    Next
                     da.Fill(dt)
                 End Using
                 Return dt
@@ -199,11 +202,14 @@ Public Module PublicVariables
     ''' <summary>
     ''' 执行 SQL 语句，返回受影响的行数；数据库文件不存在时新建。出错时抛出异常，消息后附 tag 以便定位。
     ''' </summary>
-    Public Function ExecuteSQLite(ByVal sql As String, ByVal tag As String, ByVal dbFile As String) As Integer
+    Public Function ExecuteSQLite(ByVal sql As String, ByVal tag As String, ByVal dbFile As String, ByVal ParamArray values() As Object) As Integer
         Try
             Using cn As New SQLiteConnection(SQLiteSource(dbFile))
                 cn.Open()
                 Using cmd As New SQLiteCommand(sql, cn)
+                    For i As Integer = 0 To UBound(values)
+                        cmd.Parameters.AddWithValue("@p" & i, values(i))
+                    Next
                     Return cmd.ExecuteNonQuery()
                 End Using
             End Using
