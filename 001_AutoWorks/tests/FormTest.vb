@@ -11,11 +11,45 @@ Public MustInherit Class FormTest
     Protected Sub New()
         Global.AutoWorks.G_RegOK = False
         ReDim Global.AutoWorks.G_RegEdition(3)
+        Global.AutoWorks.G_LanguageSwitch = False
         Directory.CreateDirectory(Dir)
         Form = New Global.AutoWorks.AutoWorks
         Form.Show()
         Application.DoEvents()
     End Sub
+
+    ' Brings the control's tab pages to the front (a hidden button does not click), then clicks it.
+    Protected Sub Click(c As Control)
+        Dim p As Control = c
+        While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        End While
+        Application.DoEvents()
+        CType(c, IButtonControl).PerformClick()
+        Application.DoEvents()
+    End Sub
+
+    ' Answers the next file dialog with this file (Mono's dialog: the file-name box, then Open).
+    Protected Sub ChooseFile(file As String)
+        Dialogs.Answer = DialogResult.OK
+        Dialogs.OnDialog = Sub(d)
+                               Dim all = Descendants(d)
+                               Dim box = all.OfType(Of ComboBox).FirstOrDefault(Function(b) b.GetType Is GetType(ComboBox) AndAlso b.DropDownStyle <> ComboBoxStyle.DropDownList)
+                               If box Is Nothing Then Exit Sub
+                               box.Text = file
+                               all.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                           End Sub
+    End Sub
+
+    Protected Shared Function Descendants(c As Control) As List(Of Control)
+        Dim list As New List(Of Control)
+        For Each x As Control In c.Controls
+            list.Add(x)
+            list.AddRange(Descendants(x))
+        Next
+        Return list
+    End Function
 
     ' Calls a private method of the form by name, as the form's own handlers do.
     Protected Function [Call](name As String, ParamArray args() As Object) As Object
