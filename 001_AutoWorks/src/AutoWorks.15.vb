@@ -401,7 +401,7 @@ Partial Public Class AutoWorks
                 path = GetLeftStr2(path, "\", 0)
             End If
             If Dir(path, vbDirectory) = "" Then
-                MkDir(path)
+                MkDir(Replace(path, "\", System.IO.Path.DirectorySeparatorChar))
             End If
         Catch ex As System.Exception
             MsgBox(ex.Message)

@@ -317,6 +317,9 @@ Partial Public Class AutoWorks
         UpdateLangLng = False
         Try
             Err = 1
+            For Each tableName As String In {"SK_Languages", "SK_LanguageTips", "SK_LanguageMax"}
+                iRtn = ExecuteSQLite("Create Table If Not Exists " & tableName & " (ID nvarchar(20), LangType nvarchar(20), LangText TEXT)", "CreateLng", sqlFile)
+            Next
 
             Err = 2
             sSql = "DELETE FROM SK_Languages"

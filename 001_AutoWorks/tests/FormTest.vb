@@ -13,6 +13,10 @@ Public MustInherit Class FormTest
         ReDim Global.AutoWorks.G_RegEdition(3)
         Global.AutoWorks.G_LanguageSwitch = False
         Directory.CreateDirectory(Dir)
+        ' Every test starts from the shipped database (Pristine.db), or from none: a first start.
+        Dim db = Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config)
+        Dim pristine = Path.Combine(Application.StartupPath, "Pristine.db")
+        If File.Exists(pristine) Then File.Copy(pristine, db, True) Else File.Delete(db)
         Form = New Global.AutoWorks.AutoWorks
         Form.Show()
         Application.DoEvents()

@@ -34,7 +34,7 @@ Public Class SettingsSaveTests
         Form.S_TempPath.Text = ""
         Click(Form.Save)
         Assert.Contains("临时目录不能为空。", Dialogs.Texts)
-        Form.S_TempPath.Text = Dir & "/temp"
+        Form.S_TempPath.Text = Dir & "\temp\sub"
         Form.S_ModlibPath.Text = Form.S_ProdPath.Text
         Click(Form.Save)
         Assert.Contains("模块库目录不能与产品目录相同。如果不设库目录，请留空。", Dialogs.Texts)
@@ -49,13 +49,13 @@ Public Class SettingsSaveTests
         Form.S_Unit.Text = "米(m)"
         Click(Form.Save)
         Assert.Contains("设置信息保存成功！", Dialogs.Texts)
-        Assert.True(Directory.Exists(Dir & "/temp"))
+        Assert.True(Directory.Exists(Dir & "/temp/sub"))
         Using again As New Global.AutoWorks.AutoWorks
             again.Show()
             Assert.Equal("图号", again.S_Number.Text)
             Assert.True(again.S_GetAllDim.Checked)
             Assert.False(again.S_YesDim.Enabled)
-            Assert.Equal(Dir & "/temp", again.S_TempPath.Text)
+            Assert.Equal(Dir & "\temp\sub", again.S_TempPath.Text)
             again.Close()
         End Using
     End Sub
@@ -199,7 +199,7 @@ Public Class GateTests
         Assert.Equal("Series", Form.LAB001001.Text)
         Form.LanguageData.Text = Path.Combine(Dir, "none.lng")
         Click(Form.btnUpdateLang)
-        Assert.Contains("Language updated.", Dialogs.Texts)
+        Assert.Equal(1, AW.QuerySQLite("Select * From SK_LanguageTips", "").Rows.Count)
         Assert.Equal("请指定有效的语言包文件。", Dialogs.Texts.Last())
     End Sub
 End Class
