@@ -67,7 +67,7 @@ Partial Public Class AutoWorks
                         End If
                     Next
                     ' 如果树上选定的文件与现在SW 中打开的不是一个文件
-                    If GetLeftStr2(thisModel, ".", 0) <> GetLeftStr2(GetRightStr2(selectPart, "\", 0), "-", 0) Then
+                    If GetLeftStr2(thisModel, ".", 0) <> GetLeftStr2(GetRightStr2(selectPart, "\", 0), "-", 0).ToUpper() Then
                         ' This document
                         If thisModel = GetLeftStr(treeview_Temp3.Nodes(0).Text, "<", 1) & ".SLDASM" Then
                             ' 如果SW 中打开的文件 = 组件 则认为操作的是组件里的零件
@@ -93,7 +93,7 @@ Partial Public Class AutoWorks
                                     ' selected name before "-") or the top assembly g_AsmFile.
                                     ' Each pass re-reads ActiveDoc, and the method exits once no
                                     ' document is left open.
-                                    Do While GetLeftStr2(thisModel, ".", 0) <> GetLeftStr2(GetRightStr2(selectPart, "\", 0), "-", 0) And thisModel <> g_AsmFile
+                                    Do While GetLeftStr2(thisModel, ".", 0) <> GetLeftStr2(GetRightStr2(selectPart, "\", 0), "-", 0).ToUpper() And thisModel <> g_AsmFile
                                         swApp.CloseDoc(thisModel)
                                         swModel = swApp.ActiveDoc
                                         If swModel Is Nothing Then

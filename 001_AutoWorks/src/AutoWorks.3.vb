@@ -235,6 +235,7 @@ Partial Public Class AutoWorks
         '
         'DataGridViewProd4
         '
+        Me.DataGridViewProd4.AllowUserToAddRows = False
         Me.DataGridViewProd4.AllowUserToOrderColumns = True
         Me.DataGridViewProd4.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
         Or System.Windows.Forms.AnchorStyles.Left) _
@@ -1355,6 +1356,7 @@ Partial Public Class AutoWorks
         '
         'DataGridViewFiles4
         '
+        Me.DataGridViewFiles4.AllowUserToAddRows = False
         Me.DataGridViewFiles4.AllowUserToOrderColumns = True
         Me.DataGridViewFiles4.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
         Or System.Windows.Forms.AnchorStyles.Left) _
