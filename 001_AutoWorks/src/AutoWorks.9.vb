@@ -334,7 +334,7 @@ Partial Public Class AutoWorks
                         ' The inner loop ends on its first pass. So each row from 1 on whose
                         ' column 5 is exactly the pattern marker is dropped once, whatever the
                         ' earlier rows hold.
-                        If Tree(i, 5) = "阵" Then
+                        If Tree(i, 0) <> "#" And Tree(i, 5) = "阵" Then
                             Tree(i, 0) = "#"
                             SuppCount += 1
                             Exit For

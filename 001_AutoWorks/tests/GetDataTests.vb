@@ -13,7 +13,7 @@ Public Class GetDataTests
         D = Dir.Replace("/", "\") & "\"
         Model("PLATE.SLDPRT", "[Configuration Default]", "名称 = 底板", "代号 = PL-1", "[Feature Sketch1]", "Type = ProfileFeature", "Dim ^YL = 0.2", "Dim D2 = 0.1 driven")
         Model("BOLT.SLDPRT", "[Document]", "Toolbox = standard", "[Feature Boss1]", "Type = Extrusion", "Dim D1 = 0.01")
-        Model("SUB.SLDASM", "[Component PLATE-1]", "Path = PLATE.SLDPRT", "[Component BOLT-1]", "Path = BOLT.SLDPRT")
+        Model("SUB.SLDASM", "[Component PLATE-1]", "Path = PLATE.SLDPRT", "State = pattern", "[Component BOLT-1]", "Path = BOLT.SLDPRT")
         Model("TOP.SLDASM", "[Configuration Default]", "名称 = 总装", "[Component SUB-1]", "Path = SUB.SLDASM", "[Component PLATE-1]", "Path = PLATE.SLDPRT", "State = fixed")
         Global.AutoWorks.G_RegOK = True
         Form.TabControlMain.SelectedTab = Form.TabPageAdv
@@ -61,7 +61,7 @@ Public Class GetDataTests
         Assert.Equal({"BOLT-1<Default>", "PLATE-1<Default>"}, Texts(root.Nodes(1).Nodes))
         Assert.Equal("TOP<Default>\SUB-1<Default>\PLATE-1<Default>", root.Nodes(1).Nodes(1).FullPath)
         Assert.Equal({"TOP", "TOP\PLATE-1", "TOP\SUB-1", "TOP\SUB-1\BOLT-1", "TOP\SUB-1\PLATE-1"}, Column(Form.DataGridViewFiles2, 1))
-        Assert.Equal({"", "固", "", "标", ""}, Column(Form.DataGridViewFiles2, 7).Select(Function(s) s & "").ToArray())
+        Assert.Equal({"", "固", "", "标", "阵"}, Column(Form.DataGridViewFiles2, 7).Select(Function(s) s & "").ToArray())
         ' The second PLATE.SLDPRT <Default> lists its properties once.
         Assert.Equal({"0", "1", "2", "3"}, Column(Form.DataGridViewFiles3, 0))
         Assert.Equal({"总装", "底板", "", ""}, Column(Form.DataGridViewFiles3, 3))
@@ -70,6 +70,7 @@ Public Class GetDataTests
         Form.TreeViewTree.SelectedNode = root.Nodes(1).Nodes(1)
         Assert.Equal({"PLATE.SLDPRT", "Default", "底板"}, {Form.DocName.Text, Form.ConfigName.Text, Form.PropName.Text})
 
+        Form.S_MergeSameCfg.Checked = False
         GetData(1)
         Assert.Equal({"PLATE-1<Default>", "SUB-1<Default>"}, Texts(Form.TreeViewTree.Nodes(0).Nodes))
         Assert.Empty(Form.TreeViewTree.Nodes(0).Nodes(1).Nodes)
