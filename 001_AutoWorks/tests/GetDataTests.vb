@@ -95,9 +95,16 @@ Public Class GetDataTests
         Assert.EndsWith("SUB.SLDASM", Sw.ActiveDoc.GetPathName())
         Assert.Equal("TOP<Default>\SUB-1<Default>", Fld("g_subFullPath"))
 
+        Global.AutoWorks.G_RegEdition(3) = True
+        GetData(3)
+        Assert.Equal({"2", "2"}, Column(Form.DataGridViewFiles4, 0))
+
         Form.ShowSubTree.Checked = False
         Assert.Same(Form.TabPageTree, Form.TabControlTree.SelectedTab)
         Assert.Equal(5, Form.DataGridViewFiles2.Rows.Count)
+        Assert.Equal(0, Form.DataGridViewFiles4.Rows.Count)
+        Form.ShowSubTree.Checked = True
+        Assert.Equal({"^YL", "D2"}, Column(Form.DataGridViewFiles4, 1))
     End Sub
 
     <Fact>
