@@ -95,6 +95,18 @@ Partial Public Class AutoWorks
                         PropName.Text = DataGridViewFiles3.Rows(0).Cells(3).Value
                     End If
 
+                Case g_ComboBoxGetData(5)
+                    '//提取对应图纸：结构树中各模型同名的图纸
+                    If (ShowSubTree.Checked And g_SubTree Is Nothing) Or (Not ShowSubTree.Checked And g_Tree Is Nothing) Then
+                        msgStr = "请先打开对应的SW总装模型，并【提取总装结构】。"
+                        msgStr = GetLanguage(msgStr, "MSG001067")
+                        MsgBox(msgStr)
+                        Return
+                    End If
+                    TabControlFiles.SelectedTab = TabPageDrw
+                    Call GetDrwList()
+                    Call WriteAllDrw()
+
                 Case Else
                     msgStr = "请重新选择正确的操作类型。"
                     msgStr = GetLanguage(msgStr, "MSG001037")
@@ -364,7 +376,7 @@ Partial Public Class AutoWorks
 #Region "结构树及列表显示"
 
     ''' <summary>
-    ''' 子装结构：结构树页及各列表在总装与子装之间切换。读取过参数文件的树显示读取的状态和属性。
+    ''' 子装结构：结构树页及各列表（状态、属性、尺寸、图纸）在总装与子装之间切换。读取过参数文件的树显示读取的状态和属性。
     ''' </summary>
     Private Sub ShowSubTree_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ShowSubTree.CheckedChanged
         Try
@@ -378,6 +390,7 @@ Partial Public Class AutoWorks
                 tempList = g_TreeList
                 If g_TreeRead Is Nothing Then SetConfigProp() Else SetConfigPropFromExcel()
             End If
+            WriteAllDrw()
             If (ShowSubTree.Checked And g_NewSubList IsNot Nothing) Or (Not ShowSubTree.Checked And g_NewList IsNot Nothing) Then
                 WriteAllDims()
                 Exit Sub

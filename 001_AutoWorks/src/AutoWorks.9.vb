@@ -114,7 +114,7 @@ Partial Public Class AutoWorks
             End If
 
             Tree(0, Info_Cfgs) = Join(cfgNames, "|")
-            Tree(0, Just_Path) = swModel.GetPathName.ToUpper
+            Tree(0, Just_Path) = swModel.GetPathName
             ' Columns 7 to 10 hold the PDM name, number, type and material. VERTRES is the
             ' material column.
             Tree(0, 7) = PDMNameVal 'Component PDM Name
@@ -185,8 +185,8 @@ Partial Public Class AutoWorks
                 ' Suppressed components are not read through cModeldoc2. Their properties are
                 ' filled only when S_Suppress is checked, by opening the file.
                 If InStr(Tree(i, Info_Note), "压") Or Tree(i, Info_Comp) = "" Then
-                    Tree(i, Just_Path) = Component.GetPathName.ToUpper
-                    Tree(i, Info_Path) = GetRightStr2(Tree(i, Just_Path), "\", 0)
+                    Tree(i, Just_Path) = Component.GetPathName
+                    Tree(i, Info_Path) = GetRightStr2(Tree(i, Just_Path), "\", 0).ToUpper
                     Tree(i, Info_Cfg) = Component.ReferencedConfiguration
                     Tree(i, Info_Cfgs) = Tree(i, Info_Cfg)
 
@@ -238,8 +238,8 @@ Partial Public Class AutoWorks
                     End If
                 Else
                     cfgNames = cModeldoc2.GetConfigurationNames
-                    Tree(i, Just_Path) = Component.GetPathName.ToUpper
-                    Tree(i, Info_Path) = GetRightStr2(Tree(i, Just_Path), "\", 0)
+                    Tree(i, Just_Path) = Component.GetPathName
+                    Tree(i, Info_Path) = GetRightStr2(Tree(i, Just_Path), "\", 0).ToUpper
                     Tree(i, Info_Cfg) = Component.ReferencedConfiguration
 
                     customPropMaterial = cModeldoc2.Extension.CustomPropertyManager(Tree(i, Info_Cfg))

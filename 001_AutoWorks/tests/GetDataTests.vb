@@ -15,6 +15,8 @@ Public Class GetDataTests
         Model("BOLT.SLDPRT", "[Document]", "Toolbox = standard", "[Feature Boss1]", "Type = Extrusion", "Dim D1 = 0.01")
         Model("SUB.SLDASM", "[Component PLATE-1]", "Path = PLATE.SLDPRT", "State = pattern", "[Component BOLT-1]", "Path = BOLT.SLDPRT")
         Model("TOP.SLDASM", "[Configuration Default]", "名称 = 总装", "[Component SUB-1]", "Path = SUB.SLDASM", "[Component PLATE-1]", "Path = PLATE.SLDPRT", "State = fixed")
+        Model("PLATE.SLDDRW", "[Document]", "Reference = PLATE.SLDPRT")
+        Model("SUB.SLDDRW", "[Document]", "Reference = SUB.SLDASM")
         Global.AutoWorks.G_RegOK = True
         Form.TabControlMain.SelectedTab = Form.TabPageAdv
         Application.DoEvents()
@@ -153,6 +155,24 @@ Public Class GetDataTests
         Assert.Equal({"4", "4"}, Column(Form.DataGridViewFiles4, 0))
         Dim dims = CType(Fld("g_DimList"), String(,))
         Assert.Equal({"D2", "D2@Sketch1", "100", "Read-only"}, Enumerable.Range(0, 4).Select(Function(j) dims(1, j)))
+    End Sub
+
+    <Fact>
+    Public Sub DrawingsOfTheTreesModels()
+        GetData(5)
+        Assert.Equal("请先打开对应的SW总装模型，并【提取总装结构】。", Dialogs.Texts.Last())
+        Open("TOP.SLDASM")
+        GetData(0)
+        GetData(5)
+        Assert.Equal({"<零件图>", "<装配图>"}, Column(Form.DataGridViewFiles5, 0))
+        Assert.Equal({"PLATE", "SUB"}, Column(Form.DataGridViewFiles5, 1))
+        Assert.Equal({D & "PLATE.SLDDRW", "底板"}, {Form.DataGridViewFiles5.Rows(0).Cells(2).Value, Form.DataGridViewFiles5.Rows(0).Cells(3).Value})
+        Form.TreeViewTree.SelectedNode = Form.TreeViewTree.Nodes(0).Nodes(1)
+        GetData(2)
+        GetData(5)
+        Assert.Equal({"SUB", "PLATE"}, Column(Form.DataGridViewFiles5, 1))
+        Form.ShowSubTree.Checked = False
+        Assert.Equal({"PLATE", "SUB"}, Column(Form.DataGridViewFiles5, 1))
     End Sub
 
     <Fact>
