@@ -69,6 +69,7 @@ Partial Public Class AutoWorks
                 msgStr = GetLanguage(msgStr, "MSG001088")
                 msgStr = Replace(msgStr, "$##$", FilePathName)
                 MsgBox(msgStr)
+                Exit Sub
             End If
             ParaFileName = FilePathName
             '

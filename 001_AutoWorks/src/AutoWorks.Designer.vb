@@ -957,6 +957,7 @@ Partial Class AutoWorks
         '
         'DataGridViewProd1
         '
+        Me.DataGridViewProd1.AllowUserToAddRows = False
         Me.DataGridViewProd1.AllowUserToOrderColumns = True
         Me.DataGridViewProd1.Anchor = CType((((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
             Or System.Windows.Forms.AnchorStyles.Left) _

@@ -1,5 +1,5 @@
 ' Base of the AutoWorks tests: a fresh main window (Load run) with the licence state reset,
-' the default database in the test's output folder, and a dialog answerer for the code's MsgBox.
+' the shipped default database copied to Application.StartupPath/G_Config (the test's own), and a dialog answerer for the code's MsgBox.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public MustInherit Class FormTest
@@ -12,6 +12,9 @@ Public MustInherit Class FormTest
         Global.AutoWorks.G_RegOK = False
         ReDim Global.AutoWorks.G_RegEdition(3)
         Directory.CreateDirectory(Dir)
+        ' The database lies in Dir, named from Application.StartupPath (the test host's folder, which the test runs of all worktrees share).
+        Global.AutoWorks.G_Config = String.Concat(Enumerable.Repeat("../", Application.StartupPath.Trim("/"c).Split("/"c).Length)) & Dir.TrimStart("/"c) & "/AutoWorks.db"
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pristine.db"), Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config), True)
         Form = New Global.AutoWorks.AutoWorks
         Form.Show()
         Application.DoEvents()
