@@ -394,15 +394,17 @@ Partial Public Class AutoWorks
         End If
         If ValueList Is Nothing Then Exit Sub
         DGVComboList.Parent = DataGridViewProd1
+        DGVComboList.ItemHeight = DGVComboList.Font.Height
         DGVComboList.Items.Clear()
         DGVComboList.Items.AddRange(ValueList)
         DGVComboList.Bounds = DataGridViewProd1.GetCellDisplayRectangle(3, e.RowIndex, False)
         DGVComboList.Tag = e.RowIndex
+        DGVComboList.Text = DataGridViewProd1.Rows(e.RowIndex).Cells(3).Value
         DGVComboList.Visible = True
     End Sub
 
     Private Sub DGVComboList_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles DGVComboList.SelectedIndexChanged
-        If DGVComboList.Parent IsNot DataGridViewProd1 Or DGVComboList.SelectedIndex < 0 Then Exit Sub
+        If DGVComboList.Parent IsNot DataGridViewProd1 Or Not DGVComboList.Visible Or DGVComboList.SelectedIndex < 0 Then Exit Sub
         DataGridViewProd1.Rows(DGVComboList.Tag).Cells(3).Value = DGVComboList.Text
         DGVComboList.Visible = False
     End Sub
