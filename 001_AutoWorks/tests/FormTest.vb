@@ -55,6 +55,16 @@ Public MustInherit Class FormTest
         Return list
     End Function
 
+    ' A private field of the form.
+    Protected Property Field(name As String) As Object
+        Get
+            Return GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
+        End Get
+        Set(value As Object)
+            GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, value)
+        End Set
+    End Property
+
     ' Calls a private method of the form by name, as the form's own handlers do.
     Protected Function [Call](name As String, ParamArray args() As Object) As Object
         Return GetType(Global.AutoWorks.AutoWorks).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form, args)
