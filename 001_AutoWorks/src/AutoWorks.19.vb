@@ -28,7 +28,7 @@ Partial Public Class AutoWorks
     Private Function GetHashID(ByVal text As String) As String
         Const chars As String = "0123456789ABCDEFGHJKLMNPQRSTUVWXYZ"
         GetHashID = ""
-        For Each b As Byte In MD5.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(text)).Take(20)
+        For Each b As Byte In SHA1.Create().ComputeHash(System.Text.Encoding.UTF8.GetBytes(text)).Take(20)
             GetHashID &= chars(b Mod chars.Length)
         Next
     End Function
@@ -76,12 +76,13 @@ Partial Public Class AutoWorks
         formRP.ShowDialog()
     End Sub
 
+    '网页由系统的默认浏览器打开
     Private Sub LinkMore_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkMore.LinkClicked
-        Process.Start(G_MoreInfo)
+        ShellExecute(Me.Handle.ToInt32, "open", G_MoreInfo, "", "", 1)
     End Sub
 
     Private Sub PictureBoxMain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBoxMain.Click, logo3.Click
-        Process.Start(G_MainPage)
+        ShellExecute(Me.Handle.ToInt32, "open", G_MainPage, "", "", 1)
     End Sub
 
 #End Region

@@ -30,7 +30,11 @@ Public MustInherit Class FormTest
             p = p.Parent
         End While
         Application.DoEvents()
-        CType(c, IButtonControl).PerformClick()
+        If TypeOf c Is IButtonControl Then
+            CType(c, IButtonControl).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        End If
         Application.DoEvents()
     End Sub
 
