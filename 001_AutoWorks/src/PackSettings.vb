@@ -10,14 +10,15 @@ Public Class PackSettings
             S_IgnoreCase.Checked = G_IgnoreCase
             S_Search.Text = G_Search
             S_NewStr.Text = G_NewStr
+            S_PackLib.Checked = G_PackLib
             ' Runs after the loaded values so that unregistered copies always get the fixed
             ' suffix, overriding G_Suffix, and cannot pick property renaming.
             If G_RegOK = False Then
                 S_Suffix.Text = "-{NEW}"
                 S_Suffix.Enabled = False
                 ReNameProp.Enabled = False
-                ' S_PackLib is not loaded from G_PackLib, so it opens checked and, when disabled
-                ' here, OK always stores True.
+                ' S_PackLib opens checked and, when disabled here, OK always stores True.
+                S_PackLib.Checked = True
                 S_PackLib.Enabled = False
             End If
         Catch ex As Exception

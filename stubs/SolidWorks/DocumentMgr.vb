@@ -31,6 +31,29 @@ Namespace SolidWorks.Interop.swdocumentmgr
                 Return New SwDMConfigurationMgr With {.Doc = Doc}
             End Get
         End Property
+
+        ' The file's own custom property ("" when it has none).
+        Public Function GetCustomProperty(FieldName As String) As String
+            Dim v As String = ""
+            Doc.Props("").TryGetValue(FieldName, v)
+            Return If(v, "")
+        End Function
+
+        ' A component or drawing reference to OldFullPath now points at NewFullPath (in memory until Save).
+        Public Sub ReplaceReference(OldFullPath As String, NewFullPath As String)
+            For Each c In Doc.Comps.Where(Function(r) sldworks.PathKey(r.Path) = sldworks.PathKey(OldFullPath))
+                c.Path = NewFullPath
+            Next
+            For i = 0 To Doc.Refs.Count - 1
+                If sldworks.PathKey(Doc.Refs(i)) = sldworks.PathKey(OldFullPath) Then Doc.Refs(i) = NewFullPath
+            Next
+        End Sub
+
+        ' Writes the document back to its file; 0 saved.
+        Public Function Save() As Integer
+            sldworks.WriteFile(Doc, Doc.FilePath)
+            Return 0
+        End Function
     End Class
 
     Public Class SwDMConfigurationMgr
@@ -41,12 +64,19 @@ Namespace SolidWorks.Interop.swdocumentmgr
         End Function
 
         Public Function GetConfigurationByName(ConfigName As String) As SwDMConfiguration14
-            Return If(Doc.Cfgs.Any(Function(c) sldworks.Same(c, ConfigName)), New SwDMConfiguration14 With {.Doc = Doc}, Nothing)
+            Return If(Doc.Cfgs.Any(Function(c) sldworks.Same(c, ConfigName)), New SwDMConfiguration14 With {.Doc = Doc, .Cfg = ConfigName}, Nothing)
         End Function
     End Class
 
     Public Class ISwDMConfiguration14
-        Friend Doc As sldworks.ModelDoc2
+        Friend Doc As sldworks.ModelDoc2, Cfg As String
+
+        ' The configuration's custom property ("" when it has none).
+        Public Function GetCustomProperty(FieldName As String) As String
+            Dim v As String = ""
+            If Doc.Props.ContainsKey(Cfg) Then Doc.Props(Cfg).TryGetValue(FieldName, v)
+            Return If(v, "")
+        End Function
 
         ' The top-level components (suppressed ones too); Nothing when there are none.
         Public Function GetComponents() As Object
