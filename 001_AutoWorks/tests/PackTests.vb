@@ -23,11 +23,10 @@ Public Class PackTests
         File.WriteAllText(Dir & "/temp/Sub.SLDASM", "[Component Pin-1]" & vbLf & "Path = " & Dir & "/lib\Pin.SLDPRT" & vbLf & "[Component Bracket-2]" & vbLf & "Path = parts\Bracket.SLDPRT")
         File.WriteAllText(Dir & "/lib/Pin.SLDPRT", "[Feature Top]" & vbLf & "Type = RefPlane")
         Form.S_TempPath.Text = Dir & "/temp"
+        Form.ComboBoxProd3.SelectedIndex = Form.ComboBoxProd3.Items.Add("F-1")
         Dim prod(0, 8) As String
         prod(0, 1) = "F-1" : prod(0, 3) = "Frame\Frame.SLDASM"
         SetField("g_Prod23", prod)
-        Form.ComboBoxProd3.Items.Add("F-1")
-        Form.ComboBoxProd3.SelectedIndex = 0
         SetField("g_ModlibPath", Dir & "/lib")
         SetField("g_dmDocMgr", New SwDMApplication4)
         Form.txtPackPath.Text = Dir & "/pack"
@@ -128,17 +127,20 @@ Public Class PackTests
 
     <Fact>
     Public Sub ReportedMistakes()
-        Form.btnPack.PerformClick()
+        Dim said = Sub(b As Button, text As String)
+                       b.PerformClick()
+                       Assert.Equal(text, Dialogs.Texts.LastOrDefault())
+                   End Sub
+        said(Form.btnPack, "请先指定打包文件的保存路径。")
         Form.txtPackPath.Text = Dir & "/pack"
-        Form.btnPack.PerformClick()
-        Form.btnBOM.PerformClick()
+        said(Form.btnPack, "请先完成选型。")
+        said(Form.btnBOM, "请先完成选型。")
         MakeProduct()
         SetField("g_dmDocMgr", Nothing)
-        Form.btnPack.PerformClick()
-        Form.S_PrgPath.Text = Dir & "/none.exe"
-        Form.btnBOM.PerformClick()
-        Assert.Equal({"请先指定打包文件的保存路径。", "请先完成选型。", "请先完成选型。", "SOLIDWORKS文档管理器未获授权，无法读取模型的参考引用，打包中止。", "报表程序【" & Dir & "/none.exe】不存在，请在设置中指定程序路径。"}, Dialogs.Texts)
+        said(Form.btnPack, "SOLIDWORKS文档管理器未获授权，无法读取模型的参考引用，打包中止。")
         Assert.False(Directory.Exists(Dir & "/pack"))
+        Form.S_PrgPath.Text = Dir & "/none.exe"
+        said(Form.btnBOM, "报表程序【" & Dir & "/none.exe】不存在，请在设置中指定程序路径。")
     End Sub
 
     <Fact>
