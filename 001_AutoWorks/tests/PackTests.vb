@@ -1,5 +1,4 @@
 ' Tab 自动设计: 命名规则 (PackSettings), save path, 打包项目, 生成报表; 设置: 正则表达式.
-Imports System.Reflection
 Imports SolidWorks.Interop.swdocumentmgr
 
 Public Class PackTests
@@ -8,10 +7,6 @@ Public Class PackTests
     Public Sub New()
         G_ReNameReplace = True : G_RenameRule = "SK-<Code>-<Name>" : G_Prefix = "" : G_Suffix = "-{NEW}"
         G_IgnoreCase = True : G_Search = "" : G_NewStr = "" : G_PackLib = True : G_PackSettings = False
-    End Sub
-
-    Private Sub SetField(name As String, value As Object)
-        GetType(Global.AutoWorks.AutoWorks).GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Form, value)
     End Sub
 
     ' The state after 完成选型: product F-1 whose assembly Frame is in S_TempPath with a part in parts\ and
@@ -26,9 +21,9 @@ Public Class PackTests
         Form.ComboBoxProd3.SelectedIndex = Form.ComboBoxProd3.Items.Add("F-1")
         Dim prod(0, 8) As String
         prod(0, 1) = "F-1" : prod(0, 3) = "Frame\Frame.SLDASM"
-        SetField("g_Prod23", prod)
-        SetField("g_ModlibPath", Dir & "/lib")
-        SetField("g_dmDocMgr", New SwDMApplication4)
+        Field("g_Prod23") = prod
+        Field("g_ModlibPath") = Dir & "/lib"
+        Field("g_dmDocMgr") = New SwDMApplication4
         Form.txtPackPath.Text = Dir & "/pack"
     End Sub
 
@@ -95,7 +90,7 @@ Public Class PackTests
         MakeProduct()
         Dim args = MakeProgram()
         G_Prefix = "P-" : G_Search = "bracket" : G_NewStr = "BK" : G_PackLib = False
-        Form.S_BatchCoding.Checked = True
+        Form.S_BatchCoding.Checked = True : Form.BC_NewCodFile.Text = "-{NEW}"
         Form.btnPack.PerformClick()
         Assert.Contains("项目打包完成，共4个文件。", Dialogs.Texts)
         Assert.Equal({"P-BK-{NEW}.SLDPRT", "P-Frame-{NEW}.SLDASM", "P-Sub-{NEW}.SLDASM"}, Directory.GetFiles(Dir & "/pack").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f, StringComparer.Ordinal))
@@ -109,6 +104,7 @@ Public Class PackTests
         MakeProduct()
         G_RegOK = True
         G_ReNameReplace = False
+        Form.S_Number.Text = "代号" : Form.S_Name.Text = "名称"
         Form.S_BatchCoding.Checked = False
         Form.btnPack.PerformClick()
         Assert.Contains("项目打包完成，共4个文件。", Dialogs.Texts)
@@ -136,7 +132,7 @@ Public Class PackTests
         said(Form.btnPack, "请先完成选型。")
         said(Form.btnBOM, "请先完成选型。")
         MakeProduct()
-        SetField("g_dmDocMgr", Nothing)
+        Field("g_dmDocMgr") = Nothing
         said(Form.btnPack, "SOLIDWORKS文档管理器未获授权，无法读取模型的参考引用，打包中止。")
         Assert.False(Directory.Exists(Dir & "/pack"))
         Form.S_PrgPath.Text = Dir & "/none.exe"
