@@ -13,9 +13,18 @@ Public MustInherit Class FormTest
         ReDim Global.AutoWorks.G_RegEdition(3)
         Global.AutoWorks.G_LanguageSwitch = False
         Directory.CreateDirectory(Dir)
-        ' Every test starts from the shipped database (Pristine.db), or from none: a first start.
+        ' Under the test host the program's folder (StartupPath) is the host's: the data that ships with
+        ' the program is copied there from the test's output, and every test starts from the shipped
+        ' database (Pristine.db), or from none: a first start.
+        Dim home = AppDomain.CurrentDomain.BaseDirectory
+        For Each f In {"Template", "产品分类"}.Where(Function(d) Directory.Exists(Path.Combine(home, d))).SelectMany(Function(d) Directory.GetFiles(Path.Combine(home, d), "*", SearchOption.AllDirectories))
+            Dim target = Path.Combine(Application.StartupPath, f.Substring(home.Length))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(f, target, True)
+        Next
+        Global.AutoWorks.G_Config = "AutoWorks_" & Process.GetCurrentProcess().Id & ".db"
         Dim db = Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config)
-        Dim pristine = Path.Combine(Application.StartupPath, "Pristine.db")
+        Dim pristine = Path.Combine(home, "Pristine.db")
         If File.Exists(pristine) Then File.Copy(pristine, db, True) Else File.Delete(db)
         Form = New Global.AutoWorks.AutoWorks
         Form.Show()
@@ -81,6 +90,7 @@ Public MustInherit Class FormTest
         Global.AutoWorks.G_RegOK = False
         ReDim Global.AutoWorks.G_RegEdition(3)
         Try
+            File.Delete(Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config))
             Directory.Delete(Dir, True)
         Catch
         End Try
