@@ -177,7 +177,7 @@ Partial Public Class AutoWorks
         Try
             ' Row 0 of the mate grid is the only input row. Column 1 holds the part name and
             ' column 8 its full path.
-            If DataGridViewMate.Rows(0).Cells(1).Value = "" Then
+            If DataGridViewMate.Rows.Count = 0 OrElse DataGridViewMate.Rows(0).Cells(1).Value = "" Then
                 '//请先定义子装文件路径
                 msgStr = "请先定义子装文件路径。"
                 msgStr = GetLanguage(msgStr, "MSG001039")
@@ -359,10 +359,9 @@ Partial Public Class AutoWorks
                 ' partial or failed run be resumed.
                 If DataGridViewAsm.Rows(i).Cells(0).Value = False Then
                     Err = 3.1
-                    ' The mate type comes from the single input row of the mate grid, not from row
-                    ' i. Text matching no case keeps the values from the previous row, or "" and 0
-                    ' on the first row.
-                    Select Case DataGridViewMate.Rows(0).Cells(4).Value
+                    ' The mate type comes from row i's 定位类型 column. Text matching no case keeps
+                    ' the values from the previous row, or "" and 0 on the first row.
+                    Select Case DataGridViewAsm.Rows(i).Cells(5).Value
                         Case "坐标系"
                             mateTypeID = "COORDSYS"
                             mateType = swMateType_e.swMateCOORDINATE
@@ -455,6 +454,7 @@ Partial Public Class AutoWorks
             '3、退出
             Err = 4
             swModel.ClearSelection2(True)
+            swModel.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, errors, longstatus)
             swModel.ViewZoomtofit2() '//视图自适应窗口
             If AsmAll Then
                 msgStr = "自动装配已完成，请检查总成文件。"
@@ -477,6 +477,7 @@ Partial Public Class AutoWorks
         Dim filePath As String = BrowseExcel("")
         ' An empty path leaves the input row unchanged.
         If filePath <> "" Then
+            If DataGridViewMate.Rows.Count = 0 Then DataGridViewMate.Rows.Add()
             DataGridViewMate.Rows(0).Cells(8).Value = filePath
             DataGridViewMate.Rows(0).Cells(1).Value = GetLeftStr2(GetRightStr2(filePath, "\", 0), ".", 0)
         End If
