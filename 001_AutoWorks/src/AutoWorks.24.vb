@@ -21,7 +21,7 @@ Partial Public Class AutoWorks
                 Case g_ComboBoxAsmList(3)
                     filePath = BrowseExcel("xlsx")
             End Select
-            If filePath <> "" Then TextAsmPath.Text = filePath
+            If filePath <> "" Then TextAsmPath.Text = Replace(filePath, "/", "\")
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "Err: btnAsmPath")
         End Try
