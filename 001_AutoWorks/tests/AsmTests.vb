@@ -21,23 +21,18 @@ Public Class AsmTests
         Application.DoEvents()
     End Sub
 
+    Public Overrides Sub Dispose()
+        Environment.CurrentDirectory = Path.GetTempPath()
+        MyBase.Dispose()
+    End Sub
+
     ' Clicks btn with the file dialog answered by the given path.
     Private Sub Browse(file As String, btn As Action)
-        Dialogs.Answer = DialogResult.OK
-        Dialogs.OnDialog = Sub(f)
-                               Dim cb = All(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                               If cb Is Nothing Then Return
-                               cb.Text = file
-                               f.AcceptButton.PerformClick()
-                           End Sub
+        ChooseFile(file)
         btn()
         Dialogs.Answer = DialogResult.Yes
         Dialogs.OnDialog = Nothing
     End Sub
-
-    Private Function All(c As Control) As IEnumerable(Of Control)
-        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
-    End Function
 
     Private Sub Op(n As Integer)
         Form.ComboBoxAsm.SelectedIndex = n
@@ -77,14 +72,12 @@ Public Class AsmTests
         Assert.Equal("Frame", Form.TreeViewAsm.Nodes(0).Text)
         Assert.Equal({"Bracket-1", "Pin-1", "Pin-2"}, Tree())
 
-        Dim xlsx = Dir.Replace("/", "\") & "\asm.xlsx"
-        Form.ComboBoxAsm.SelectedIndex = 2
-        Assert.EndsWith("\ASM_Frame_" & Date.Today.ToString("yyyyMMdd") & ".xlsx", Form.TextAsmPath.Text)
-        Browse(xlsx, AddressOf Form.btnAsmPath.PerformClick)
-        Form.btnAsmOption.PerformClick()
+        Dim xlsx = "ASM_Frame_" & Date.Today.ToString("yyyyMMdd") & ".xlsx"
+        Op(2)
+        Assert.Equal(Dir.Replace("/", "\") & "\" & xlsx, Form.TextAsmPath.Text)
         Assert.Equal("自动装配数据导出完毕。", Dialogs.Texts.Last())
         Dim xl As New Microsoft.Office.Interop.Excel.Application
-        Dim sh = xl.Workbooks.Open(Path.Combine(Dir, "asm.xlsx")).Worksheets("自动装配")
+        Dim sh = xl.Workbooks.Open(Path.Combine(Dir, xlsx)).Worksheets("自动装配")
         Assert.Equal({"总成文件", Root, "状态", "路径", "Bracket-1", "Long", "基准轴", "Pin-2"},
                      {sh.Cells(1, 1).Value, sh.Cells(1, 2).Value, sh.Cells(2, 1).Value, sh.Cells(2, 10).Value, sh.Cells(3, 3).Value, sh.Cells(3, 4).Value, sh.Cells(4, 6).Value, sh.Cells(5, 3).Value})
         xl.Quit()
@@ -92,7 +85,7 @@ Public Class AsmTests
         Form.TSM102004.PerformClick()
         Assert.Equal(0, Form.DataGridViewAsm.Rows.Count + Form.TreeViewAsm.Nodes.Count)
         Form.ComboBoxAsm.SelectedIndex = 3
-        Browse(xlsx, AddressOf Form.btnAsmPath.PerformClick)
+        Browse(Path.Combine(Dir, xlsx), AddressOf Form.btnAsmPath.PerformClick)
         Form.btnAsmOption.PerformClick()
         Assert.Equal("自动装配信息读取完毕。", Dialogs.Texts.Last())
         Assert.Equal({"Bracket-1", "Pin-1", "Pin-2"}, Tree())
