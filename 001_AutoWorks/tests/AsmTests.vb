@@ -21,11 +21,6 @@ Public Class AsmTests
         Application.DoEvents()
     End Sub
 
-    Public Overrides Sub Dispose()
-        Environment.CurrentDirectory = Path.GetTempPath()
-        MyBase.Dispose()
-    End Sub
-
     ' Clicks btn with the file dialog answered by the given path.
     Private Sub Browse(file As String, btn As Action)
         ChooseFile(file)
