@@ -38,7 +38,7 @@ Partial Public Class AutoWorks
     '产品型号：模型路径、模型目录，零件产品为产品图模式
     Private Sub ComboBoxProd3_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ComboBoxProd3.SelectedIndexChanged
         If ComboBoxProd3.SelectedIndex < 0 Then Exit Sub
-        Dim k As Integer = ComboBoxProd3.SelectedIndex
+        Dim k As Integer = GetProdIndex()
         ShowPic(ProductPic, g_ProdPath & "\" & g_Prod23(k, 2))
         g_SourcePath = "\" & g_Prod23(k, 3)
         g_RootPath = g_ProdPath & GetLeftStr2(g_SourcePath, "\", 0)

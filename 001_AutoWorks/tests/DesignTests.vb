@@ -12,15 +12,6 @@ Public Class DesignTests
         Field("g_ProdPath") = Prod
     End Sub
 
-    Private Property Field(name As String) As Object
-        Get
-            Return GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
-        End Get
-        Set(value As Object)
-            GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, value)
-        End Set
-    End Property
-
     Private Shared Sub Cells(ws As Excel.Worksheet, row As Integer, col As Integer, ParamArray values() As Object)
         For i = 0 To values.Length - 1
             ws.Cells(row, col + i).Value = values(i)

@@ -1,5 +1,5 @@
 ' Base of the AutoWorks tests: a fresh main window (Load run) with the licence state reset,
-' the shipped default database copied to Application.StartupPath/G_Config (the test's own), and a dialog answerer for the code's MsgBox.
+' the default database in the test's output folder, and a dialog answerer for the code's MsgBox.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public MustInherit Class FormTest
@@ -11,14 +11,72 @@ Public MustInherit Class FormTest
     Protected Sub New()
         Global.AutoWorks.G_RegOK = False
         ReDim Global.AutoWorks.G_RegEdition(3)
+        Global.AutoWorks.G_LanguageSwitch = False
         Directory.CreateDirectory(Dir)
-        ' The database lies in Dir, named from Application.StartupPath (the test host's folder, which the test runs of all worktrees share).
-        Global.AutoWorks.G_Config = String.Concat(Enumerable.Repeat("../", Application.StartupPath.Trim("/"c).Split("/"c).Length)) & Dir.TrimStart("/"c) & "/AutoWorks.db"
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Pristine.db"), Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config), True)
+        ' Under the test host the program's folder (StartupPath) is the host's: the data that ships with
+        ' the program is copied there from the test's output, and every test starts from the shipped
+        ' database (Pristine.db), or from none: a first start.
+        Dim home = AppDomain.CurrentDomain.BaseDirectory
+        For Each f In {"Template", "产品分类"}.Where(Function(d) Directory.Exists(Path.Combine(home, d))).SelectMany(Function(d) Directory.GetFiles(Path.Combine(home, d), "*", SearchOption.AllDirectories))
+            Dim target = Path.Combine(Application.StartupPath, f.Substring(home.Length))
+            Directory.CreateDirectory(Path.GetDirectoryName(target))
+            File.Copy(f, target, True)
+        Next
+        Global.AutoWorks.G_Config = "AutoWorks_" & Process.GetCurrentProcess().Id & ".db"
+        Dim db = Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config)
+        Dim pristine = Path.Combine(home, "Pristine.db")
+        If File.Exists(pristine) Then File.Copy(pristine, db, True) Else File.Delete(db)
         Form = New Global.AutoWorks.AutoWorks
         Form.Show()
         Application.DoEvents()
     End Sub
+
+    ' Brings the control's tab pages to the front (a hidden button does not click), then clicks it.
+    Protected Sub Click(c As Control)
+        Dim p As Control = c
+        While p IsNot Nothing
+            If TypeOf p Is TabPage Then CType(p.Parent, TabControl).SelectedTab = CType(p, TabPage)
+            p = p.Parent
+        End While
+        Application.DoEvents()
+        If TypeOf c Is IButtonControl Then
+            CType(c, IButtonControl).PerformClick()
+        Else
+            GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})
+        End If
+        Application.DoEvents()
+    End Sub
+
+    ' Answers the next file dialog with this file (Mono's dialog: the file-name box, then Open).
+    Protected Sub ChooseFile(file As String)
+        Dialogs.Answer = DialogResult.OK
+        Dialogs.OnDialog = Sub(d)
+                               Dim all = Descendants(d)
+                               Dim box = all.OfType(Of ComboBox).FirstOrDefault(Function(b) b.GetType Is GetType(ComboBox) AndAlso b.DropDownStyle <> ComboBoxStyle.DropDownList)
+                               If box Is Nothing Then Exit Sub
+                               box.Text = file
+                               all.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                           End Sub
+    End Sub
+
+    Protected Shared Function Descendants(c As Control) As List(Of Control)
+        Dim list As New List(Of Control)
+        For Each x As Control In c.Controls
+            list.Add(x)
+            list.AddRange(Descendants(x))
+        Next
+        Return list
+    End Function
+
+    ' A private field of the form.
+    Protected Property Field(name As String) As Object
+        Get
+            Return GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
+        End Get
+        Set(value As Object)
+            GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, value)
+        End Set
+    End Property
 
     ' Calls a private method of the form by name, as the form's own handlers do.
     Protected Function [Call](name As String, ParamArray args() As Object) As Object
@@ -32,6 +90,7 @@ Public MustInherit Class FormTest
         Global.AutoWorks.G_RegOK = False
         ReDim Global.AutoWorks.G_RegEdition(3)
         Try
+            File.Delete(Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config))
             Directory.Delete(Dir, True)
         Catch
         End Try
