@@ -282,8 +282,8 @@ Partial Public Class AutoWorks
         xlBook.Close()
         xlApp.Quit()
         g_AsmFile = Tree(0, Info_Path)
-        ShowSubTree.Checked = False
         g_Tree = Tree
+        ShowSubTree.Checked = False
     End Sub
 
     Private Sub btnRefreshPara_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshPara.Click

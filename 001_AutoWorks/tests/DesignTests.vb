@@ -153,16 +153,18 @@ Public Class DesignTests
             Threading.Thread.Sleep(100)
         Next
         Assert.Equal("/e " & Prod & "\阀门\Q41F.xlsx", File.ReadAllText(Path.Combine(Dir, "opened")).Trim())
+        Form.S_ReadExcelFirst.Checked = False
+        Form.S_TreeFromPara.Checked = False
         Form.btnProdOK.PerformClick()
+        Assert.True(Field("g_LoadOK"))
+        Assert.True(File.Exists(Path.Combine(Temp, "Q41F.SLDPRT")))
+        Assert.Equal(Temp & "\Q41F.SLDDRW", Form.DataGridViewProd5.Rows(0).Cells(2).Value)
         Form.DataGridViewProd4.Rows.Clear()
         Form.TSM001002.PerformClick()
         Assert.Equal({"80", "200"}, Prod4())
         Form.TSM001003.PerformClick()
-        Assert.True(Field("g_LoadOK"))
-        Assert.True(File.Exists(Path.Combine(Temp, "Q41F.SLDPRT")))
-        Assert.Equal(Temp & "\Q41F.SLDDRW", Form.DataGridViewProd5.Rows(0).Cells(2).Value)
-        Form.TSM001003.PerformClick()
         Assert.Contains("模型已经加载过，您确定要再次加载？", Dialogs.Texts)
+        Assert.True(Field("g_LoadOK"))
     End Sub
 
     <Fact>
