@@ -78,11 +78,11 @@ Partial Public Class AutoWorks
 
     '网页由系统的默认浏览器打开
     Private Sub LinkMore_LinkClicked(ByVal sender As Object, ByVal e As LinkLabelLinkClickedEventArgs) Handles LinkMore.LinkClicked
-        ShellExecute(Me.Handle.ToInt32, "open", G_MoreInfo, "", "", 1)
+        OpenPage(G_MoreInfo)
     End Sub
 
     Private Sub PictureBoxMain_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles PictureBoxMain.Click, logo3.Click
-        ShellExecute(Me.Handle.ToInt32, "open", G_MainPage, "", "", 1)
+        OpenPage(G_MainPage)
     End Sub
 
 #End Region

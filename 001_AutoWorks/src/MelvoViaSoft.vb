@@ -6,15 +6,15 @@ Public Class MelvoViaSoft
   End Sub
 
   Private Sub PictureSKS_Click(sender As Object, e As System.EventArgs) Handles PictureSKS.Click
-    Process.Start(G_MainPage)
+    OpenPage(G_MainPage)
   End Sub
 
   Private Sub LinkAbout_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkAbout.LinkClicked
-    Process.Start(G_MainPage)
+    OpenPage(G_MainPage)
   End Sub
 
   Private Sub LinkAdv_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkAdv.LinkClicked
-    Process.Start(G_MoreInfo)
+    OpenPage(G_MoreInfo)
   End Sub
 
   Private Sub LinkReg_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkReg.LinkClicked

@@ -218,6 +218,15 @@ Public Module PublicVariables
         End Try
     End Function
 
+    Private Declare Function ShellExecute Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Long
+
+    ''' <summary>
+    ''' 用系统默认程序（浏览器、邮件）打开网页地址或文件。
+    ''' </summary>
+    Public Sub OpenPage(ByVal page As String)
+        ShellExecute(0, "open", page, "", "", 1)
+    End Sub
+
     ''' <summary>
     ''' 选择文件：ext 为 "xlsx"、"exe"、"lng" 等扩展名，"lng*" 为语言包及其 Excel 源表，空为所有文件；取消返回空。
     ''' </summary>

@@ -11,13 +11,13 @@ Public Class RegPage
     End Sub
 
     Private Sub PictureBoxPage_Click(sender As System.Object, e As System.EventArgs) Handles PictureBoxPage.Click
-        Process.Start(PublicVariables.G_MainPage)
+        PublicVariables.OpenPage(PublicVariables.G_MainPage)
 
     End Sub
 
     Private Sub Label1_Click(sender As System.Object, e As System.EventArgs) Handles Label1.Click
         ' Opens the default mail client.
-        Process.Start("mailto:" & PublicVariables.Email)
+        PublicVariables.OpenPage("mailto:" & PublicVariables.Email)
 
     End Sub
 End Class

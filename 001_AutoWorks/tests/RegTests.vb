@@ -71,13 +71,20 @@ Public Class RegTests
         Try
             GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.LinkMore, {New LinkLabelLinkClickedEventArgs(Form.LinkMore.Links(0))})
             Click(Form.logo3)
+            AW.G_SksInfo = "通知"
+            Using notice As New AW.MelvoViaSoft
+                notice.Show()
+                Assert.Equal("通知", notice.RichTextInfo.Text)
+                Dim link = notice.LinkAdv
+                GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+            End Using
             Dim t = Now
-            While (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < 2) And (Now - t).TotalSeconds < 10
+            While (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < 3) And (Now - t).TotalSeconds < 10
                 Threading.Thread.Sleep(100)
             End While
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
-        Assert.Equal({AW.G_MoreInfo, AW.G_MainPage}, File.ReadAllLines(log))
+        Assert.Equal({AW.G_MoreInfo, AW.G_MainPage, AW.G_MoreInfo}, File.ReadAllLines(log))
     End Sub
 End Class
