@@ -1,5 +1,5 @@
 ' Stand-in for the SolidWorks API (a CAD system): not a rebuild. Only the members that AutoWorks calls. Documents
-' are plain text files (see FORMAT.md); opening, reading, changing, rebuilding and saving work on those files.
+' are plain text files (see README); opening, reading, changing, rebuilding and saving work on those files.
 ' Every SldWorks object is a view of the one running application: open documents and window values are shared.
 Namespace SolidWorks.Interop.sldworks
     <System.Runtime.InteropServices.ProgId("SldWorks.Application")>
@@ -720,7 +720,7 @@ Namespace SolidWorks.Interop.sldworks
         Public Property Z As Double
     End Class
 
-    ' Feature definitions: each property is the feature's data line of the same name (see FORMAT.md).
+    ' Feature definitions: each property is the feature's data line of the same name (see README).
     Public Class SheetMetalFeatureData
         Implements IBag
         Friend Property Bag As Dictionary(Of String, String) Implements IBag.Bag

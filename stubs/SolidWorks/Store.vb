@@ -1,5 +1,5 @@
 ' Stand-in for the SolidWorks API (a CAD system): not a rebuild. This file reads and writes the stand-in's
-' documents (plain text files, see FORMAT.md) and keeps the documents that the one running application has loaded.
+' documents (plain text files, see README) and keeps the documents that the one running application has loaded.
 Namespace SolidWorks.Interop.sldworks
     Friend Interface IBag
         Property Bag As Dictionary(Of String, String)
