@@ -39,4 +39,25 @@ Public Class SolidWorksTests
         Form.S_AutoOpenSW.Checked = False
         Assert.False(Form.S_HideWin.Enabled Or Form.S_HideWin.Checked)
     End Sub
+
+    <Fact>
+    Public Sub RebuildAndSaveWritesTheModelsOfTheListInTheirNewState()
+        File.WriteAllText(Path.Combine(Dir, "A.SLDPRT"), "[Feature Sketch1]" & vbLf & "Type = ProfileFeature" & vbLf & "Dim D1 = 0.1")
+        File.WriteAllText(Path.Combine(Dir, "B.SLDPRT"), "[Feature Sketch1]" & vbLf & "Type = ProfileFeature" & vbLf & "Dim D1 = 0.1")
+        Form.S_TempPath.Text = Dir
+        [Call]("ConnectSldWorks", True)
+        Dim app As SldWorks = Field("swApp")
+        For Each name In {"A", "B"}
+            Dim model = app.OpenDoc6(Dir & "\" & name & ".SLDPRT", 1, 1, "", 0, 0)
+            model.Parameter("D1@Sketch1").SystemValue = 0.25
+            Form.DataGridViewProd2.Rows.Add()
+            Dim row = Form.DataGridViewProd2.Rows(Form.DataGridViewProd2.Rows.Count - 1 + CInt(Form.DataGridViewProd2.AllowUserToAddRows))
+            row.Cells(2).Value = name & ".SLDPRT"
+            row.Cells(7).Value = If(name = "A", 1, 0)
+        Next
+        Form.ToolStripMenuItem4.PerformClick()
+        Assert.Equal({"模型重建并保存完毕。"}, Dialogs.Texts)
+        Assert.Contains("Dim D1 = 0.25", File.ReadAllText(Path.Combine(Dir, "A.SLDPRT")))
+        Assert.Contains("Dim D1 = 0.1", File.ReadAllText(Path.Combine(Dir, "B.SLDPRT")))
+    End Sub
 End Class

@@ -76,4 +76,18 @@ Public Class WorkbookTests
         Assert.Equal("Updated", AW.QuerySQLite("Select LangText From SK_LanguageTips Where LangType = 'English'", "").Rows(0)(0))
     End Sub
 
+    <Fact>
+    Public Sub PasswordsAreClearedFromAWorkbook()
+        Dim f = Book("para.xlsx", Sub(s) s.Cell(1, 1).Value = "x")
+        Dim xl As New Microsoft.Office.Interop.Excel.Application
+        xl.Workbooks.Open(f).SaveAs(f, Password:="pw", WriteResPassword:="pw")
+        Assert.ThrowsAny(Of Exception)(Sub() xl.Workbooks.Open(f))
+        Global.AutoWorks.G_ExcelOpenPass = "pw" : Global.AutoWorks.G_ExcelWritePass = "pw"
+        Try
+            [Call]("CleanExcelDocPass", f)
+        Finally
+            Global.AutoWorks.G_ExcelOpenPass = "" : Global.AutoWorks.G_ExcelWritePass = ""
+        End Try
+        Assert.Equal("x", xl.Workbooks.Open(f).Worksheets(1).Cells(1, 1).Value)
+    End Sub
 End Class
