@@ -41,10 +41,6 @@ Public Class GetDataTests
         Application.DoEvents()
     End Sub
 
-    Private Function Fld(name As String) As Object
-        Return GetType(Global.AutoWorks.AutoWorks).GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form)
-    End Function
-
     Private Shared Function Texts(nodes As TreeNodeCollection) As String()
         Return nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray()
     End Function
@@ -95,7 +91,7 @@ Public Class GetDataTests
         Assert.Equal({"BOLT-1<Default>", "PLATE-1<Default>"}, Texts(Form.TreeViewSubTree.Nodes(0).Nodes))
         Assert.Equal({"SUB", "SUB\BOLT-1", "SUB\PLATE-1"}, Column(Form.DataGridViewFiles2, 1))
         Assert.EndsWith("SUB.SLDASM", Sw.ActiveDoc.GetPathName())
-        Assert.Equal("TOP<Default>\SUB-1<Default>", Fld("g_subFullPath"))
+        Assert.Equal("TOP<Default>\SUB-1<Default>", Field("g_subFullPath"))
 
         Global.AutoWorks.G_RegEdition(3) = True
         GetData(3)
@@ -114,7 +110,7 @@ Public Class GetDataTests
         Open("TOP.SLDASM")
         GetData(3)
         Assert.Single(Dialogs.Texts)
-        Assert.Null(Fld("g_TreeList"))
+        Assert.Null(Field("g_TreeList"))
 
         Global.AutoWorks.G_RegEdition(3) = True
         GetData(3)
@@ -131,7 +127,7 @@ Public Class GetDataTests
         Form.S_TypeVale.Text = "<^PL>"
         GetData(3)
         Assert.Equal({"3"}, Column(Form.DataGridViewFiles4, 0))
-        Assert.Equal(6, CType(Fld("g_TreeList"), String(,)).GetLength(0))
+        Assert.Equal(6, CType(Field("g_TreeList"), String(,)).GetLength(0))
     End Sub
 
     <Fact>
@@ -153,7 +149,7 @@ Public Class GetDataTests
         GetData(4)
         Assert.EndsWith("PLATE.SLDPRT", Sw.ActiveDoc.GetPathName())
         Assert.Equal({"4", "4"}, Column(Form.DataGridViewFiles4, 0))
-        Dim dims = CType(Fld("g_DimList"), String(,))
+        Dim dims = CType(Field("g_DimList"), String(,))
         Assert.Equal({"D2", "D2@Sketch1", "100", "Read-only"}, Enumerable.Range(0, 4).Select(Function(j) dims(1, j)))
     End Sub
 
@@ -178,7 +174,7 @@ Public Class GetDataTests
     <Fact>
     Public Sub ShowOnlyNewValues()
         Dim list(,) As String = {{"1", "^YL", "^YL@Sketch1", "200", "250", ""}, {"1", "D2", "D2@Sketch1", "100", "", "Read-only"}}
-        GetType(Global.AutoWorks.AutoWorks).GetField("g_NewList", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(Form, list)
+        Field("g_NewList") = list
         Form.ShowNewDim.Checked = True
         Assert.Equal({"250"}, Column(Form.DataGridViewFiles4, 4))
         Form.ShowNewDim.Checked = False
