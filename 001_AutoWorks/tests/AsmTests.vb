@@ -6,9 +6,6 @@ Public Class AsmTests
 
     Public Sub New()
         Call New Global.SolidWorks.Interop.sldworks.SldWorks().ExitApp()
-        ' The program reads its template beside Application.StartupPath, the test host's folder here.
-        Directory.CreateDirectory(Path.Combine(Application.StartupPath, "Template"))
-        File.Copy(Path.Combine(Path.GetDirectoryName(New Uri(GetType(AsmTests).Assembly.CodeBase).LocalPath), "Template", "AutoAsmTemplate.xlsx"), Path.Combine(Application.StartupPath, "Template", "AutoAsmTemplate.xlsx"), True)
         File.WriteAllText(Path.Combine(Dir, "Frame.SLDASM"), "[Feature CS1]" & vbLf & "Type = CoordSys" & vbLf & "[Feature PT1]" & vbLf & "Type = RefPoint")
         File.WriteAllText(Path.Combine(Dir, "Bracket.SLDPRT"), "[Configuration Short]" & vbLf & "[Configuration Long]" & vbLf &
             "[Feature CS0]" & vbLf & "Type = CoordSys" & vbLf & "[Feature AX0]" & vbLf & "Type = RefAxis" & vbLf & "[Feature 上视]" & vbLf & "Type = RefPlane")

@@ -40,7 +40,7 @@ Public Class DesignTests
             File.WriteAllText(Path.Combine(Prod, "阀门", "Q41F" & v & ".SLDDRW"), "[Document]" & vbLf & "Reference = Q41F.SLDPRT" & vbLf & "[Properties]" & vbLf & "版本 = " & If(v = "", "A", "B"))
         Next
         Dim xl As New Excel.Application
-        Dim wb = xl.Workbooks.Open(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Template", "AutoParaTemplate.xlsx"))
+        Dim wb = xl.Workbooks.Open(Path.Combine(Home, "Template", "AutoParaTemplate.xlsx"))
         Cells(wb.Worksheets(1), 12, 2, 1, "口径", 80, 80, "50/80/100", "", "50|80|100")
         Cells(wb.Worksheets(1), 13, 2, 2, "长度", 200, "=E12*2.5", "", "$CalcuValue$")
         Cells(wb.Worksheets(1), 14, 2, 3, "图纸", "", "-B", "", "$NewDrawing$")
@@ -60,8 +60,8 @@ Public Class DesignTests
 
     <Fact>
     Public Sub TrialExampleChosenComputedAndUpdated()
-        For Each f In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "产品分类"), "*", SearchOption.AllDirectories)
-            Dim dst = Prod & f.Substring(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "产品分类").Length)
+        For Each f In Directory.GetFiles(Path.Combine(Home, "产品分类"), "*", SearchOption.AllDirectories)
+            Dim dst = Prod & f.Substring(Path.Combine(Home, "产品分类").Length)
             Directory.CreateDirectory(Path.GetDirectoryName(dst))
             File.Copy(f, dst)
         Next

@@ -6,6 +6,8 @@ Public MustInherit Class FormTest
     Implements IDisposable
     Protected ReadOnly Form As Global.AutoWorks.AutoWorks
     Protected ReadOnly Dialogs As New DialogAnswerer(DialogResult.Yes)
+    ' The test's output folder, which holds the program's output too.
+    Protected Shared ReadOnly Home As String = Path.GetDirectoryName(GetType(FormTest).Assembly.Location) & Path.DirectorySeparatorChar
     Protected ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "awtest_" & Guid.NewGuid().ToString("N"))
 
     Protected Sub New()
@@ -16,15 +18,14 @@ Public MustInherit Class FormTest
         ' Under the test host the program's folder (StartupPath) is the host's: the data that ships with
         ' the program is copied there from the test's output, and every test starts from the shipped
         ' database (Pristine.db), or from none: a first start.
-        Dim home = AppDomain.CurrentDomain.BaseDirectory
-        For Each f In {"Template", "产品分类"}.Where(Function(d) Directory.Exists(Path.Combine(home, d))).SelectMany(Function(d) Directory.GetFiles(Path.Combine(home, d), "*", SearchOption.AllDirectories))
-            Dim target = Path.Combine(Application.StartupPath, f.Substring(home.Length))
+        For Each f In {"Template", "产品分类"}.Where(Function(d) Directory.Exists(Path.Combine(Home, d))).SelectMany(Function(d) Directory.GetFiles(Path.Combine(Home, d), "*", SearchOption.AllDirectories))
+            Dim target = Path.Combine(Application.StartupPath, f.Substring(Home.Length))
             Directory.CreateDirectory(Path.GetDirectoryName(target))
             File.Copy(f, target, True)
         Next
         Global.AutoWorks.G_Config = "AutoWorks_" & Process.GetCurrentProcess().Id & ".db"
         Dim db = Path.Combine(Application.StartupPath, Global.AutoWorks.G_Config)
-        Dim pristine = Path.Combine(home, "Pristine.db")
+        Dim pristine = Path.Combine(Home, "Pristine.db")
         If File.Exists(pristine) Then File.Copy(pristine, db, True) Else File.Delete(db)
         Form = New Global.AutoWorks.AutoWorks
         Form.Show()
