@@ -540,7 +540,7 @@ Partial Public Class AutoWorks
             DataGridViewFiles2.Rows.Clear()
             For i As Integer = 0 To UBound(tempList)
                 DataGridViewFiles2.Rows.Add(tempList(i, 0))
-                For j = 1 To 5
+                For j = 1 To 6
                     DataGridViewFiles2.Rows(i).Cells(j).Value = tempList(i, j)
                 Next
             Next
@@ -549,14 +549,15 @@ Partial Public Class AutoWorks
 
             DataGridViewFiles3.Rows.Clear()
             For i As Integer = 0 To UBound(proList)
-                ' Rows marked "#" in column 2 are not shown. Columns 0, 2, 3, 6 and 7 map to cells
-                ' 0 to 4.
+                ' Rows marked "#" in column 2 are not shown. Columns 0, 2, 4, 7, 8, 9 and 10 map to
+                ' cells 0 to 6.
                 If proList(i, 2) <> "#" Then
                     Dim rowIndex As Integer = DataGridViewFiles3.Rows.Add(proList(i, 0))
                     DataGridViewFiles3.Rows(rowIndex).Cells(1).Value = proList(i, 2)
-                    DataGridViewFiles3.Rows(rowIndex).Cells(2).Value = proList(i, 3)
-                    DataGridViewFiles3.Rows(rowIndex).Cells(3).Value = proList(i, 6)
-                    DataGridViewFiles3.Rows(rowIndex).Cells(4).Value = proList(i, 7)
+                    DataGridViewFiles3.Rows(rowIndex).Cells(2).Value = proList(i, 4)
+                    For j = 3 To 6
+                        DataGridViewFiles3.Rows(rowIndex).Cells(j).Value = proList(i, j + 4)
+                    Next
                 End If
             Next
 

@@ -348,8 +348,8 @@ Partial Public Class AutoWorks
         If ShowSubTree.Checked Then g_SubTreeDrw = Drw Else g_TreeDrw = Drw
     End Sub
 
-    '更新全部图纸：逐个打开、重建、保存并关闭
-    Private Sub RebuildDrw()
+    '更新全部图纸（SelOnly：列表中选中的图纸）：逐个打开、重建、保存并关闭
+    Private Sub RebuildDrw(Optional ByVal SelOnly As Boolean = False)
         Try
             Dim DrwView As DataGridView = If(TabControlMain.SelectedTab Is TabPageAdv, DataGridViewFiles5, DataGridViewProd5)
             Dim DrwState As String = GetLanguage("5-已更新", "STR001014")
@@ -358,7 +358,7 @@ Partial Public Class AutoWorks
             If swApp Is Nothing Then Exit Sub
             For i As Integer = 0 To DrwView.Rows.Count - 1
                 Dim sFilePath As String = DrwView.Rows(i).Cells(2).Value
-                If sFilePath <> "" Then
+                If sFilePath <> "" And (Not SelOnly OrElse DrwView.Rows(i).Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected)) Then
                     swModel = swApp.OpenDoc7(swApp.GetOpenDocSpec(sFilePath))
                     If swModel IsNot Nothing Then
                         swModel.ForceRebuild3(False)

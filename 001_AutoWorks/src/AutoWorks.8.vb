@@ -383,6 +383,7 @@ Partial Public Class AutoWorks
 
                             Case "[SMD.BendParaType]", "[SMD.折弯参数类型]"      '改默认值
                                 swCustomBendAllowance.Type = DataView.Rows(i).Cells(4).Value
+                                SetBendAllowance(swCustomBendAllowance, DataView.Rows(i).Cells(4).Value, DataView.Rows(i).Cells(5).Value)
                             Case "[SMD.1.BendTableFile]", "[SMD.1.折弯系数表]"    '不改默认值
                                 swCustomBendAllowance.BendTableFile = DataView.Rows(i).Cells(4).Value
                             Case "[SMD.2.KFactor]", "[SMD.2.K因子]"            '不改默认值
@@ -413,6 +414,7 @@ Partial Public Class AutoWorks
                             Case "[SMO.BendParaType]", "[SMO.折弯参数类型]"
                                 CObj(swSheetMetalFeatData).SetOverrideDefaultParameter2(1, True)
                                 swCustomBendAllowance.Type = DataView.Rows(i).Cells(4).Value
+                                SetBendAllowance(swCustomBendAllowance, DataView.Rows(i).Cells(4).Value, DataView.Rows(i).Cells(5).Value)
                             Case "[SMO.1.BendTableFile]", "[SMO.1.折弯系数表]"
                                 CObj(swSheetMetalFeatData).SetOverrideDefaultParameter2(1, True)
                                 swCustomBendAllowance.BendTableFile = DataView.Rows(i).Cells(4).Value

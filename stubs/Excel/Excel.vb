@@ -1,6 +1,7 @@
 ' Stand-in for the Excel interop: workbooks are real .xlsx files read and written through ClosedXML (see README).
 ' Only the members AutoWorks calls. Passwords: Workbooks.Open checks the SHA-256 hashes that SaveAs keeps in the
 ' file's custom properties (PasswordHash = open password, WriteResPasswordHash = write password); "" means none.
+' File paths may be joined with "\" as the code does.
 Imports System.Runtime.InteropServices
 Imports ClosedXML.Excel
 
@@ -45,6 +46,7 @@ Namespace Microsoft.Office.Interop.Excel
                              Optional IgnoreReadOnlyRecommended As Object = Nothing, Optional Origin As Object = Nothing, Optional Delimiter As Object = Nothing,
                              Optional Editable As Object = Nothing, Optional Notify As Object = Nothing, Optional Converter As Object = Nothing,
                              Optional AddToMru As Object = Nothing, Optional Local As Object = Nothing, Optional CorruptLoad As Object = Nothing) As Workbook
+            Filename = OnDisk(Filename)
             If Not File.Exists(Filename) Then Throw New COMException("'" & Filename & "' could not be found.")
             Dim b As New Workbook(App, New XLWorkbook(New MemoryStream(File.ReadAllBytes(Filename))))
             For Each k In {"PasswordHash", "WriteResPasswordHash"}
@@ -58,6 +60,10 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Books.Add(b)
             Return b
+        End Function
+        ' A path as the code gives it, joined with "\", on this system.
+        Friend Shared Function OnDisk(p As String) As String
+            Return If(Path.DirectorySeparatorChar = "/"c, p.Replace("\"c, "/"c), p)
         End Function
         Friend Shared Function Hash(pass As Object) As String
             If pass Is Nothing OrElse TypeOf pass Is System.Reflection.Missing OrElse CStr(pass) = "" Then Return ""
@@ -89,7 +95,7 @@ Namespace Microsoft.Office.Interop.Excel
                 If X.CustomProperties.Any(Function(c) c.Name = k) Then X.CustomProperties.Delete(k)
                 If Hashes(k) <> "" Then X.CustomProperties.Add(k, Hashes(k))
             Next
-            X.SaveAs(CStr(Filename))
+            X.SaveAs(Workbooks.OnDisk(CStr(Filename)))
         End Sub
         ' Closes without saving, as Excel does with its alerts off.
         Public Sub Close(Optional SaveChanges As Object = Nothing, Optional Filename As Object = Nothing, Optional RouteWorkbook As Object = Nothing)
@@ -205,6 +211,16 @@ Namespace Microsoft.Office.Interop.Excel
                 Return ColPt(R.RangeAddress.FirstAddress.ColumnNumber, R.RangeAddress.LastAddress.ColumnNumber)
             End Get
         End Property
+        Public Property RowHeight As Double
+            Get
+                Return W.S.Row(R.RangeAddress.FirstAddress.RowNumber).Height
+            End Get
+            Set(v As Double)
+                For n = R.RangeAddress.FirstAddress.RowNumber To R.RangeAddress.LastAddress.RowNumber
+                    W.S.Row(n).Height = v
+                Next
+            End Set
+        End Property
         Public ReadOnly Property Borders As New Borders(Me)
         Public ReadOnly Property Interior As New Interior(Me)
         Public ReadOnly Property Font As New Font(Me)
@@ -288,7 +304,7 @@ Namespace Microsoft.Office.Interop.Excel
         ' Left, Top, Width, Height in points; a negative size keeps the picture's own.
         Public Function AddPicture(Filename As String, LinkToFile As Object, SaveWithDocument As Object,
                                    Left As Single, Top As Single, Optional Width As Single = -1, Optional Height As Single = -1) As Shape
-            Dim p = S.AddPicture(Filename).MoveTo(CInt(Left / 0.75), CInt(Top / 0.75))
+            Dim p = S.AddPicture(Workbooks.OnDisk(Filename)).MoveTo(CInt(Left / 0.75), CInt(Top / 0.75))
             If Width >= 0 AndAlso Height >= 0 Then p.WithSize(CInt(Width / 0.75), CInt(Height / 0.75))
             Return New Shape With {.Name = p.Name}
         End Function

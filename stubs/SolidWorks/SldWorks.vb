@@ -74,7 +74,7 @@ Namespace SolidWorks.Interop.sldworks
     End Class
 
     Public Class ModelDoc2
-        Friend FilePath As String, Kind As Integer, ActiveCfg As String = "", Toolbox As Boolean, Dirty As Boolean
+        Friend FilePath As String, Kind As Integer, ActiveCfg As String = "", Toolbox As Boolean, Dirty As Boolean, Mat As String = ""
         Friend Cfgs As New List(Of String), Feats As New List(Of Feature), Comps As New List(Of CompRec), Refs As New List(Of String)
         Friend Props As New Dictionary(Of String, Dictionary(Of String, String))(StringComparer.OrdinalIgnoreCase)
         Friend Sel As New List(Of Pick)
@@ -166,6 +166,31 @@ Namespace SolidWorks.Interop.sldworks
             Next
             Return Sel.Count > 0
         End Function
+
+        ' The next instance name of a file in this assembly: "Bracket-3" after "Bracket-1" and "Bracket-2".
+        Friend Function NewName(Title As String) As String
+            Dim b = Title & "-", n = 0
+            For Each r In Comps.Where(Function(g) g.Name.StartsWith(b, StringComparison.OrdinalIgnoreCase))
+                Dim i As Integer
+                If Integer.TryParse(r.Name.Substring(b.Length), i) Then n = Math.Max(n, i)
+            Next
+            Return b & (n + 1)
+        End Function
+
+        ' Deletes the selected components from the assemblies that hold them.
+        Public Sub EditDelete()
+            For Each c In Sel.Select(Function(p) p.Obj).OfType(Of Component2)()
+                c.Owner.Comps.Remove(c.Rec)
+                c.Owner.Dirty = True
+            Next
+            Sel.Clear()
+        End Sub
+
+        ' A part's material, one for all configurations; Database is the material library it comes from.
+        Public Sub SetMaterialPropertyName2(ConfigName As String, Database As String, Name As String)
+            Mat = Name
+            Dirty = True
+        End Sub
 
         ' TolType, TolMax, TolMin go to the selected dimension; the display settings after them are not kept.
         Public Function EditDimensionProperties2(TolType As Integer, TolMax As Double, TolMin As Double, ParamArray Display() As Object) As Boolean
@@ -307,12 +332,7 @@ Namespace SolidWorks.Interop.sldworks
         Public Function AddComponent5(CompName As String, ConfigOption As Integer, NewConfigName As String, UseConfigForPartReferences As Boolean, ExactConfigName As String, X As Double, Y As Double, Z As Double) As Component2
             Dim m = Loaded.Values.FirstOrDefault(Function(d) Same(d.FilePath, CompName) OrElse Same(FileOf(d.FilePath), CompName))
             If m Is Nothing OrElse m Is Me Then Return Nothing
-            Dim b = m.Title & "-", n = 0
-            For Each r In Comps.Where(Function(g) g.Name.StartsWith(b, StringComparison.OrdinalIgnoreCase))
-                Dim i As Integer
-                If Integer.TryParse(r.Name.Substring(b.Length), i) Then n = Math.Max(n, i)
-            Next
-            Dim rec As New CompRec With {.Name = b & (n + 1), .Path = m.FilePath, .Config = If(ExactConfigName <> "", ExactConfigName, m.ActiveCfg)}
+            Dim rec As New CompRec With {.Name = NewName(m.Title), .Path = m.FilePath, .Config = If(ExactConfigName <> "", ExactConfigName, m.ActiveCfg)}
             If Comps.Count = 0 Then rec.States.Add("fixed")
             Comps.Add(rec)
             Dirty = True
@@ -324,6 +344,21 @@ Namespace SolidWorks.Interop.sldworks
                 c.SetState("fixed", False)
             Next
         End Sub
+
+        ' The selected components (ReplaceAllInstance: with every instance of their file in the same assembly) take
+        ' FileName in ConfigName ("": its active one); an instance of another file is named after it, "Plate-3".
+        Public Function ReplaceComponents2(FileName As String, ConfigName As String, ReplaceAllInstance As Boolean, ReOpenOption As Integer, ReattachMates As Boolean) As Boolean
+            Dim m = LoadDoc(FileName), l = Sel.Select(Function(p) p.Obj).OfType(Of Component2)().ToList()
+            If m Is Nothing OrElse l.Count = 0 Then Return False
+            For Each c In l
+                For Each r In c.Owner.Comps.Where(Function(x) x Is c.Rec OrElse (ReplaceAllInstance AndAlso PathKey(x.Path) = PathKey(c.Rec.Path))).ToList()
+                    If Not Same(FileOf(r.Path), FileOf(FileName)) Then r.Name = c.Owner.NewName(m.Title)
+                    r.Path = FileName : r.Config = ConfigName
+                Next
+                c.Owner.Dirty = True
+            Next
+            Return True
+        End Function
 
         ' Mates the two selected entities: coordinate systems (swMateCOORDINATE), or two planes, axes or points of
         ' one kind (swMateCOINCIDENT). ErrorStatus: 1 the selection does not fit, 2 both sides are fixed.

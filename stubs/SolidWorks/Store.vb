@@ -114,6 +114,7 @@ Namespace SolidWorks.Interop.sldworks
                         If lk = "activeconfiguration" Then d.ActiveCfg = v
                         If lk = "toolbox" Then d.Toolbox = Same(v, "standard")
                         If lk = "reference" Then d.Refs.Add(FullOf(p, v))
+                        If lk = "material" Then d.Mat = v
                     Case "properties", "configuration" : bag(key) = v
                     Case "feature"
                         If lk = "type" Then
@@ -141,6 +142,7 @@ Namespace SolidWorks.Interop.sldworks
         Friend Sub WriteFile(d As ModelDoc2, p As String)
             Dim w As New List(Of String) From {"[Document]", "ActiveConfiguration = " & d.ActiveCfg}
             If d.Toolbox Then w.Add("Toolbox = standard")
+            If d.Mat <> "" Then w.Add("Material = " & d.Mat)
             w.AddRange(d.Refs.Select(Function(r) "Reference = " & RelOf(p, r)))
             Section(w, "[Properties]", d.Props(""))
             For Each c In d.Cfgs
