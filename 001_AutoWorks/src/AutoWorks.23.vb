@@ -222,6 +222,7 @@ Partial Public Class AutoWorks
     Private Sub UpdateCompState()
         Dim swComp As Component2
         Dim NewFile As String
+        Dim n As Integer = 0
         For i As Integer = 1 To DataGridViewFiles2.Rows.Count - 1
             With DataGridViewFiles2.Rows(i)
                 swComp = SelectComp(.Cells(1).Value)
@@ -230,6 +231,7 @@ Partial Public Class AutoWorks
                 If Strings.Left(.Cells(6).Value & "", 1) = "2" Then
                     If .Cells(5).Value = "Y" Then swModel.EditSuppress2() Else swModel.EditUnsuppress2()
                 End If
+                If InStr("12", Strings.Left(.Cells(6).Value & "", 1)) > 0 Then n = n + 1
                 NewFile = .Cells(3).Value & ""
                 If NewFile <> "" And InStr(NewFile, "\") = 0 Then NewFile = GetLeftStr2(swComp.GetPathName, "\", 0) & "\" & NewFile
                 If NewFile <> "" And NewFile.ToUpper <> swComp.GetPathName.ToUpper Then
@@ -240,10 +242,15 @@ Partial Public Class AutoWorks
                         MsgBox(msgStr)
                     Else
                         swAssembly.ReplaceComponents2(NewFile, .Cells(4).Value & "", False, 0, True)
+                        n = n + 1
                     End If
                 End If
             End With
         Next
+        msgStr = "更新了【" & n & "】项组件状态。"
+        msgStr = GetLanguage(msgStr, "MSG001130")
+        msgStr = Replace(msgStr, "$##$", n)
+        MsgBox(msgStr)
     End Sub
 
     ''' <summary>
@@ -255,6 +262,7 @@ Partial Public Class AutoWorks
         Dim cModel As ModelDoc2
         Dim swCustProp As CustomPropertyManager
         Dim Value As String
+        Dim n As Integer = 0
         For Each row As DataGridViewRow In DataGridViewFiles3.Rows
             If row.IsNewRow Then Continue For
             cModel = TreeModel(row.Cells(0).Value)
@@ -268,7 +276,12 @@ Partial Public Class AutoWorks
                 End If
                 If Value <> "" Then swCustProp.Add3(PropNames(j), 30, Value, 2)
             Next
+            n = n + 1
         Next
+        msgStr = "更新了【" & n & "】个模型的属性信息。"
+        msgStr = GetLanguage(msgStr, "MSG001131")
+        msgStr = Replace(msgStr, "$##$", n)
+        MsgBox(msgStr)
     End Sub
 
     ''' <summary>
@@ -302,8 +315,8 @@ Partial Public Class AutoWorks
             MsgBox(msgStr)
             Exit Sub
         End If
-        Dim folderList() As String = {g_ModlibPath & IIf(Strings.Right(g_ModlibPath, 1) = "\", "", "\")}
-        Dim subFolderList() As String = GetSubFolders(folderList(0))
+        Dim folderList() As String = {g_ModlibPath}
+        Dim subFolderList() As String = GetSubFolders(g_ModlibPath)
         If subFolderList IsNot Nothing Then folderList = folderList.Concat(subFolderList).ToArray
         Dim TopName As String = GetLeftStr2(GetRightStr2(swModel.GetPathName(), "\", 0), ".", 0)
         Dim SameDims As New Dictionary(Of String, String)
@@ -313,7 +326,7 @@ Partial Public Class AutoWorks
             If swComp.IsSuppressed Then Continue For
             FileName = GetRightStr2(swComp.GetPathName, "\", 0)
             NewFile = CheckFileInPath(folderList, FileName)
-            If S_ReplacePart.Checked And folderList.Count(Function(f) Dir(f & FileName) <> "") > 1 Then NewFile = ""
+            If S_ReplacePart.Checked And folderList.Count(Function(f) Dir(f & IIf(Strings.Right(f, 1) = "\", "", "\") & FileName) <> "") > 1 Then NewFile = ""
             If NewFile = "" And S_CheckReplace.Checked Then
                 Call CollectDimensions(False, swComp.GetModelDoc2)
                 If g_DimList IsNot Nothing Then
