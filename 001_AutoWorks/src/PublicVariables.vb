@@ -65,7 +65,7 @@ Public Module PublicVariables
     Public Const Info_Cfg As Integer = 3    '配置
     Public Const Info_Cfgs As Integer = 4   '全部配置，以"|"连接
     Public Const Info_Note As Integer = 5   '状态标记 压隐虚排阵镜封智固标
-    Public Const Just_Path As Integer = 6   '全路径（大写）
+    Public Const Just_Path As Integer = 6   '全路径
 
     ''' <summary>
     ''' 注册页地址：注册服务器地址加软件ID、公司名和机器码。此处不改变授权状态。
