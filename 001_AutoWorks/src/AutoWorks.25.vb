@@ -21,11 +21,7 @@ Partial Public Class AutoWorks
     '当前产品的总装配体：完成选型后位于临时目录中；未选型时提示并返回空
     Private Function GetProdAsm() As String
         GetProdAsm = ""
-        If ComboBoxProd3.Text <> "" And g_Prod23 IsNot Nothing Then
-            For j As Integer = 0 To UBound(g_Prod23)
-                If ComboBoxProd3.Text = g_Prod23(j, 1) Then GetProdAsm = S_TempPath.Text & "\" & GetRightStr2(g_Prod23(j, 3), "\", 0)
-            Next
-        End If
+        If ComboBoxProd3.Text <> "" And g_Prod23 IsNot Nothing Then GetProdAsm = GetTempPath() & "\" & GetRightStr2(g_Prod23(GetProdIndex(), 3), "\", 0)
         If GetProdAsm = "" OrElse Dir(GetProdAsm) = "" Then
             msgStr = "请先完成选型。"
             msgStr = GetLanguage(msgStr, "MSG001020")
