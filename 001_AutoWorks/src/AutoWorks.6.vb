@@ -102,14 +102,14 @@ Partial Public Class AutoWorks
                     COM.ShowDialog()
                     ' Setting SelectedTab raises Selected again, but for the registration tab,
                     ' which is not gated, so this does not loop.
-                    TabControlMain.SelectedTab = TabPageReg
+                    BeginInvoke(Sub() TabControlMain.SelectedTab = TabPageReg)
                 End If
 
                 If e.TabPage.Name = "TabPageAdv" Then
                     G_SksInfo = "    您的软件为免费体验版，不支持高级管理功能。" + vbCrLf + "    感谢您的参与和评估，如需更多功能，请联系我们。"
                     Dim COM As New MelvoViaSoft()
                     COM.ShowDialog()
-                    TabControlMain.SelectedTab = TabPageReg
+                    BeginInvoke(Sub() TabControlMain.SelectedTab = TabPageReg)
                 End If
             End If
 
@@ -126,7 +126,7 @@ Partial Public Class AutoWorks
                     Dim COM As New MelvoViaSoft()
                     COM.ShowDialog()
                     ' The user is sent back to the first settings tab after the notice is closed.
-                    TabControlSet.SelectedTab = TAB004001
+                    BeginInvoke(Sub() TabControlSet.SelectedTab = TAB004001)
                 End If
             End If
 

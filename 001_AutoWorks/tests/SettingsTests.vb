@@ -123,6 +123,8 @@ Public Class GateTests
         Form.TabControlMain.SelectedTab = Form.TabPageAsm
         Application.DoEvents()
         Assert.Same(Form.TabPageReg, Form.TabControlMain.SelectedTab)
+        Assert.False(Form.TabPageAsm.Visible)
+        Assert.True(Form.TabPageReg.Visible)
         Form.TabControlMain.SelectedTab = Form.TabPageAdv
         Application.DoEvents()
         Assert.Same(Form.TabPageReg, Form.TabControlMain.SelectedTab)
@@ -130,6 +132,7 @@ Public Class GateTests
         Form.TabControlSet.SelectedTab = Form.TAB004003
         Application.DoEvents()
         Assert.Same(Form.TAB004001, Form.TabControlSet.SelectedTab)
+        Assert.False(Form.TAB004003.Visible)
         Assert.Equal(3, Dialogs.Texts.Count)
         Assert.Contains("高级选项", Global.AutoWorks.G_SksInfo)
         Global.AutoWorks.G_RegOK = True
