@@ -474,7 +474,7 @@ Partial Public Class AutoWorks
 
     '添加子装 / 创建mate选择一个零件（作为单独装配体的mate中的一个零件）
     Private Sub AddSubAsm()
-        Dim filePath As String = Replace(BrowseExcel(""), "/", "\")
+        Dim filePath As String = BrowseExcel("")
         ' An empty path leaves the input row unchanged.
         If filePath <> "" Then
             If DataGridViewMate.Rows.Count = 0 Then DataGridViewMate.Rows.Add()

@@ -377,6 +377,7 @@ Partial Public Class AutoWorks
         ' g_ProdPath is updated before validation, so it changes even when the save is rejected
         ' further down.
         g_ProdPath = S_ProdPath.Text
+        g_ModlibPath = S_ModlibPath.Text
 
         '处理路径的5种形式
         If g_ProdPath = "" Then

@@ -25,7 +25,6 @@ Partial Public Class AutoWorks
             '建立数据表，并写入未保存过的设置
             SaveSettings(False)
             SetProdPath()
-            g_ModlibPath = S_ModlibPath.Text
             GetUnitSys()
 
             Err = "Language"

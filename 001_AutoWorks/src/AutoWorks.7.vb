@@ -445,7 +445,7 @@ Partial Public Class AutoWorks
         tmp0 = S_Language.Text
         ' Compares the chosen language with the saved option. This handler sets G_LanguageSwitch
         ' but does not clear it.
-        tmp1 = GetOption("S_Language", S_Language.Text)
+        tmp1 = GetOption("S_Language", (S_Language.Text))
         If tmp0 <> tmp1 Then G_LanguageSwitch = True
         If G_LanguageSwitch = True Then
             ' Loading is skipped when the database has no SK_Languages table.

@@ -241,7 +241,7 @@ Public Module PublicVariables
                 Else
                     dlg.Filter = ext & " (*." & ext & ")|*." & ext
                 End If
-                If dlg.ShowDialog() = DialogResult.OK Then BrowseExcel = dlg.FileName
+                If dlg.ShowDialog() = DialogResult.OK Then BrowseExcel = Replace(dlg.FileName, "/", "\")
             End Using
         Catch ex As Exception
             MsgBox(ex.Message & vbCrLf & "Err: BrowseExcel")

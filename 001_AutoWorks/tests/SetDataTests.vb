@@ -225,7 +225,11 @@ Public Class SetDataTests
         OpenTop()
         SetData(7)
         Assert.Equal("未发现模块库目录，请检查设置。", Dialogs.Texts.Last())
-        Field("g_ModlibPath") = Path.Combine(Dir, "lib")
+        Form.S_ModlibPath.Text = Path.Combine(Dir, "lib")
+        Form.S_TempPath.Text = Dir
+        Click(Form.Save)
+        Assert.Equal("设置信息保存成功！", Dialogs.Texts.Last())
+        Form.TabControlMain.SelectedTab = Form.TabPageAdv
         Form.S_ReplacePart.Checked = True
         Form.S_CheckReplace.Checked = True
         SetData(7)
@@ -276,7 +280,7 @@ Public Class SetDataTests
         Model("x.xlsx", "")
         ChooseFile(Path.Combine(Dir, "x.xlsx"))
         Click(Form.btnBrowse)
-        Assert.Equal(Path.Combine(Dir, "x.xlsx"), Form.txtBorwse.Text)
+        Assert.Equal(Path.Combine(Dir, "x.xlsx").Replace("/", "\"), Form.txtBorwse.Text)
     End Sub
 
     <Fact>

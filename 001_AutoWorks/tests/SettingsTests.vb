@@ -9,20 +9,20 @@ Public Class SettingsTests
         File.WriteAllText(f, "x")
         ChooseFile(f)
         Click(Form.btnBrowseProd)
-        Assert.Equal(f, Form.ProductData.Text)
+        Assert.Equal(f.Replace("/", "\"), Form.ProductData.Text)
         Dim exe = Path.Combine(Dir, "bom.exe")
         File.WriteAllText(exe, "x")
         ChooseFile(exe)
         Click(Form.btnBrowsePrg)
-        Assert.Equal(exe, Form.S_PrgPath.Text)
+        Assert.Equal(exe.Replace("/", "\"), Form.S_PrgPath.Text)
         Dim lng = Path.Combine(Dir, "en.lng")
         File.WriteAllText(lng, "x")
         ChooseFile(lng)
         Click(Form.btnBrowseLang)
-        Assert.Equal(lng, Form.LanguageData.Text)
+        Assert.Equal(lng.Replace("/", "\"), Form.LanguageData.Text)
         Dialogs.Answer = DialogResult.Cancel : Dialogs.OnDialog = Nothing
         Click(Form.btnBrowseLang)
-        Assert.Equal(lng, Form.LanguageData.Text)
+        Assert.Equal(lng.Replace("/", "\"), Form.LanguageData.Text)
     End Sub
 End Class
 
@@ -79,7 +79,11 @@ Public Class SettingsSaveTests
         Form.S_Language.Text = "English"
         Assert.Equal("Series", Form.LAB001001.Text)
         Assert.Equal("Name", Form.HDT101002.HeaderText)
+        Form.S_TempPath.Text = Dir
+        Click(Form.Save)
+        Assert.Contains("设置信息保存成功！", Dialogs.Texts)
         Form.S_Language.Text = "中文简体"
+        Assert.Equal("中文简体", Form.S_Language.Text)
         Assert.Equal("产品大类", Form.LAB001001.Text)
     End Sub
 

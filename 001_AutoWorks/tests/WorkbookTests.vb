@@ -64,7 +64,9 @@ Public Class WorkbookTests
                                                        s.Cell(3, 6).Value = "Updated"
                                                        s.Cell(5, 2).Value = "LAB001002"
                                                    End Sub)
-        Form.LanguageData.Text = Dir & "\lang.xlsx"
+        ChooseFile(Path.Combine(Dir, "lang.xlsx"))
+        Click(Form.btnBrowseLang)
+        Dialogs.Answer = DialogResult.Yes : Dialogs.OnDialog = Nothing
         Click(Form.btnUpdateLang)
         Dim lng = Path.Combine(Dir, "_LanguageUpdatePackage15.lng")
         Assert.Equal(2, AW.QuerySQLite("Select * From SK_Languages", lng).Rows.Count)
