@@ -179,6 +179,7 @@ Partial Public Class AutoWorks
             Erase g_NewSubList
             If S_ReadExcelFirst.Checked Then
                 GetTreeFromExcel(ProdPath)
+                SetTree(TreeViewProd)
             Else
                 LoadProdData()
                 If Not g_LoadOK Then Exit Sub
@@ -225,7 +226,9 @@ Partial Public Class AutoWorks
             Dim TempPath As String = GetTempPath()
             CreateFolders(TempPath)
             Dim ModelFile As String = TempPath & "\" & GetRightStr2(g_SourcePath, "\", 0)
-            swApp.CloseDoc(ModelFile)
+            For Each doc As ModelDoc2 In swApp.GetDocuments()
+                If InStr(1, doc.GetPathName, TempPath & "\", CompareMethod.Text) = 1 Then swApp.CloseDoc(doc.GetPathName)
+            Next
             Dim FileName As String = Dir(g_RootPath & "\*.*")
             While FileName <> ""
                 FileCopy(g_RootPath & "\" & FileName, TempPath & "\" & FileName)
@@ -250,6 +253,7 @@ Partial Public Class AutoWorks
             Else
                 GetAsmAllComponents()
             End If
+            SetTree(TreeViewProd)
             g_LoadOK = True
             GetDrwList()
         Catch ex As Exception

@@ -170,13 +170,16 @@ Partial Public Class AutoWorks
     End Sub
 
     ''' <summary>
-    ''' 结构树：g_Tree（子装结构时 g_SubTree）写入 TreeViewTree（TreeViewSubTree），节点 Tag 为行号。
+    ''' 结构树：g_Tree（子装结构时 g_SubTree）写入 TreeViewTree（TreeViewSubTree），节点 Tag 为行号；
+    ''' 给出 tv 时（自动设计的 TreeViewProd），g_Tree 写入 tv，示例文字不再显示。
     ''' 节点文本为层级路径中其上级节点以下的部分加“&lt;配置&gt;”，所以 FullPath 去掉各级“&lt;配置&gt;\”后即为该行第0列。
     ''' </summary>
-    Private Sub SetTree()
+    Private Sub SetTree(Optional ByVal tv As TreeView = Nothing)
         Dim Tree(,) As String
-        Dim tv As TreeView
-        If ShowSubTree.Checked Then
+        If tv IsNot Nothing Then
+            Tree = g_Tree
+            Label_ex.Visible = False
+        ElseIf ShowSubTree.Checked Then
             Tree = g_SubTree
             tv = TreeViewSubTree
         Else

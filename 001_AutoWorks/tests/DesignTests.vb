@@ -58,19 +58,26 @@ Public Class DesignTests
         Return Form.DataGridViewProd4.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).Select(Function(r) CStr(r.Cells(4).Value)).ToArray()
     End Function
 
-    <Fact>
-    Public Sub TrialExampleChosenComputedAndUpdated()
-        For Each f In Directory.GetFiles(Path.Combine(Home, "产品分类"), "*", SearchOption.AllDirectories)
-            Dim dst = Prod & f.Substring(Path.Combine(Home, "产品分类").Length)
+    ' The trial example's files copied to Prod\机架\<folder>.
+    Private Sub Trial(Optional folder As String = "支架")
+        For Each f In Directory.GetFiles(Path.Combine(Home, "产品分类", "机架", "支架"))
+            Dim dst = Path.Combine(Prod, "机架", folder, Path.GetFileName(f))
             Directory.CreateDirectory(Path.GetDirectoryName(dst))
             File.Copy(f, dst)
         Next
         Form.ComboBoxProd1.SelectedIndex = -1
         Form.ComboBoxProd1.SelectedIndex = 0
+    End Sub
+
+    <Fact>
+    Public Sub TrialExampleChosenComputedAndUpdated()
+        Trial()
         Assert.Equal("ZJ-400落地支架【标准;落地】[长度=200-800][高度=300-600]", Form.ComboBoxProd3.Text)
         Assert.NotNull(Form.ProductPic.Image)
         Form.btnProdOK.PerformClick()
         Assert.Equal({"400", "200", "10", "300"}, Prod4())
+        Assert.False(Form.Label_ex.Visible)
+        Assert.Equal({"底板-1<Default>", "立柱-1<Default>"}, Form.TreeViewProd.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
         Form.DataGridViewProd1.Rows(0).Cells(3).Value = "700"
         Form.DataGridViewProd1.Rows(1).Cells(3).Value = "500"
         Form.btnRefreshPara.PerformClick()
@@ -82,6 +89,25 @@ Public Class DesignTests
         Assert.Contains("Dim D1 = 0.012", plate)
         Assert.Contains("Dim D1 = 0.5", File.ReadAllText(Path.Combine(Temp, "立柱.SLDPRT")))
         Assert.Equal("5-已更新", Form.DataGridViewProd5.Rows(0).Cells(4).Value)
+    End Sub
+
+    <Fact>
+    Public Sub SecondProductAfterRebuildKeepsItsOwnParts()
+        Dim second = Path.Combine(Prod, "机架", "支架2", "立柱.SLDPRT")
+        Global.AutoWorks.ExecuteSQLite("INSERT INTO SK_ProductType (ID, Name, PicPath, AsmPath, DocPath, SameDoc, Company) VALUES ('1-1-2', 'ZJ-500', '', '机架\支架2\支架.SLDASM', '机架\支架2\支架参数.xlsx', '', @p0)", "", "", Global.AutoWorks.G_EX_SK)
+        [Call]("ShowProdData")
+        Trial("支架2")
+        File.WriteAllText(second, File.ReadAllText(second).Replace("Dim D2 = 0.05", "Dim D2 = 0.06"))
+        Trial()
+        Form.S_ReadExcelFirst.Checked = False
+        Form.btnProdOK.PerformClick()
+        Form.btnRefreshPara.PerformClick()
+        Form.ToolStripMenuItem4.PerformClick()
+        Form.ComboBoxProd3.SelectedIndex = 1
+        Form.btnProdOK.PerformClick()
+        Form.DataGridViewProd1.Rows(0).Cells(3).Value = "700"
+        Form.btnRebuildProd.PerformClick()
+        Assert.Contains("Dim D2 = 0.06", File.ReadAllText(Path.Combine(Temp, "立柱.SLDPRT")))
     End Sub
 
     <Fact>

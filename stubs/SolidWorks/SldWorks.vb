@@ -58,6 +58,11 @@ Namespace SolidWorks.Interop.sldworks
             Close(Name)
         End Sub
 
+        ' The documents open in a window.
+        Public Function GetDocuments() As Object
+            Return Windows.ToArray()
+        End Function
+
         Public Sub ExitApp()
             Windows.Clear()
             Loaded.Clear()
