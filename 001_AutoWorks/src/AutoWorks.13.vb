@@ -456,7 +456,7 @@ Partial Public Class AutoWorks
         Return RetValue
     End Function
 
-    Private Sub CopyNewDrw()
+    Private Sub CopyNewDrw(Optional ByVal SelOnly As Boolean = False)
         Try
             ' With no suffix set, nothing is copied.
             If g_NewDrwName = "" Then Exit Sub
@@ -476,8 +476,10 @@ Partial Public Class AutoWorks
 
             Dim srcName As String, dstName As String, dstPath As String
             Dim List_rowi As Integer
-            For List_rowi = 0 To DataGridViewProd5.Rows.Count - 1
-                dstPath = DataGridViewProd5.Rows(List_rowi).Cells(2).Value '结构树，图纸文件路径
+            Dim DrwView As DataGridView = If(TabControlMain.SelectedTab Is TabPageAdv, DataGridViewFiles5, DataGridViewProd5)
+            For List_rowi = 0 To DrwView.Rows.Count - 1
+                If SelOnly AndAlso Not DrwView.Rows(List_rowi).Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected) Then Continue For
+                dstPath = DrwView.Rows(List_rowi).Cells(2).Value '结构树，图纸文件路径
                 srcName = GetLeftStr2(dstPath, "\", 0) + "\"
                 dstName = GetRightStr2(dstPath, "\", 0)
                 dstName = GetLeftStr2(dstName, ".", 0)

@@ -69,7 +69,7 @@ Partial Public Class AutoWorks
                     TabControlFiles.SelectedTab = TabPageDrw
                     Dim RootPath As String = g_RootPath
                     g_RootPath = GetLeftStr2(g_asmPath, "\", 0)
-                    Call CopyNewDrw()
+                    Call CopyNewDrw(True)
                     g_RootPath = RootPath
                     Call RebuildDrw(True)
 
@@ -231,7 +231,7 @@ Partial Public Class AutoWorks
                 If Strings.Left(.Cells(6).Value & "", 1) = "2" Then
                     If .Cells(5).Value = "Y" Then swModel.EditSuppress2() Else swModel.EditUnsuppress2()
                 End If
-                If InStr("12", Strings.Left(.Cells(6).Value & "", 1)) > 0 Then n = n + 1
+                If Strings.Left(.Cells(6).Value & "", 1) Like "[12]" Then n = n + 1
                 NewFile = .Cells(3).Value & ""
                 If NewFile <> "" And InStr(NewFile, "\") = 0 Then NewFile = GetLeftStr2(swComp.GetPathName, "\", 0) & "\" & NewFile
                 If NewFile <> "" And NewFile.ToUpper <> swComp.GetPathName.ToUpper Then

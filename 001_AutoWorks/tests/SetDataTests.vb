@@ -145,6 +145,12 @@ Public Class SetDataTests
         Assert.DoesNotContain("PLATE-2", Text("TOP.SLDASM"))
 
         OpenTop()
+        Form.DataGridViewFiles2.Rows(1).Cells(4).Value = "Long"
+        Form.DataGridViewFiles2.Rows(1).Cells(6).Value = "1-变配置"
+        SetData(3)
+        Assert.Contains("更新了【1】项组件状态。", Dialogs.Texts)
+
+        OpenTop()
         With Form.DataGridViewFiles2
             Assert.Equal({"TOP", "TOP\PLATE-1", "TOP\SUB-1", "TOP\SUB-1\BOX-1"}, Column(Form.DataGridViewFiles2, 1))
             .Rows(1).Cells(3).Value = "PLATE2.SLDPRT"
@@ -248,6 +254,7 @@ Public Class SetDataTests
         Form.ComboBoxGetData.SelectedIndex = 5
         Form.btnGetData.PerformClick()
         Model("SUB-B.SLDDRW", "[Document]", "Reference = SUB.SLDASM", "[Properties]", "版本 = B")
+        Model("PLATE-B.SLDDRW", "[Document]", "Reference = PLATE.SLDPRT")
         Field("g_NewDrwName") = "-B"
         Form.DataGridViewFiles5.ClearSelection()
         Form.DataGridViewFiles5.Rows(1).Selected = True
