@@ -78,13 +78,14 @@ Public Class RegTests
                 Dim link = notice.LinkAdv
                 GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
             End Using
+            Click(page.Controls.Find("Label1", True)(0))
             Dim t = Now
-            While (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < 3) And (Now - t).TotalSeconds < 10
+            While (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < 4) And (Now - t).TotalSeconds < 10
                 Threading.Thread.Sleep(100)
             End While
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
-        Assert.Equal({AW.G_MoreInfo, AW.G_MainPage, AW.G_MoreInfo}, File.ReadAllLines(log))
+        Assert.Equal({AW.G_MoreInfo, AW.G_MainPage, AW.G_MoreInfo, "mailto:" & AW.Email}, File.ReadAllLines(log))
     End Sub
 End Class

@@ -1,7 +1,8 @@
 /* Native stand-in for the Windows DLL calls AutoWorks makes, mapped by <dllmap> in its App.config:
    user32 GetDC/ReleaseDC and gdi32 GetDeviceCaps read the screen from the X display ($DISPLAY, Xlib);
-   shell32 ShellExecuteA opens a file through xdg-open (an executable file is run with its parameters)
-   and returns the codes Windows returns. Built by Native.targets: gcc -shared -fPIC winapi.c -lX11. */
+   shell32 ShellExecuteA opens a file or an address (https:, mailto:, ...) through xdg-open (an executable
+   file is run with its parameters) and returns the codes Windows returns.
+   Built by Native.targets: gcc -shared -fPIC winapi.c -lX11. */
 #define _GNU_SOURCE
 #include <X11/Xlib.h>
 #include <errno.h>
@@ -63,8 +64,8 @@ int64_t ShellExecuteA(int32_t hwnd, const char *op, const char *file, const char
     struct stat ds;
     if (stat(cwd, &ds) || !S_ISDIR(ds.st_mode)) cwd[0] = 0;            /* not a folder: ignored */
   }
-  const char *colon = strstr(file, "://");
-  int url = colon && colon - file > 1 && !strchr(file, '\\');
+  size_t scheme = strspn(file, "ABCDEFGHIJKLMNOPQRSTUVWXYZabcdefghijklmnopqrstuvwxyz");
+  int url = scheme > 1 && file[scheme] == ':' && !strchr(file, '\\');  /* "mailto:", "https:"; "C:" is a drive */
   if (url || file[0] == '/' || file[0] == '\\' || !cwd[0]) snprintf(path, sizeof path, "%s", file);
   else snprintf(path, sizeof path, "%s/%s", cwd, file);
   struct stat st;
