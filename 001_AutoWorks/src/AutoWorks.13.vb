@@ -475,11 +475,8 @@ Partial Public Class AutoWorks
             End If
 
             Dim srcName As String, dstName As String, dstPath As String
-            Dim List_rowi As Integer
-            Dim DrwView As DataGridView = If(TabControlMain.SelectedTab Is TabPageAdv, DataGridViewFiles5, DataGridViewProd5)
-            For List_rowi = 0 To DrwView.Rows.Count - 1
-                If SelOnly AndAlso Not DrwView.Rows(List_rowi).Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected) Then Continue For
-                dstPath = DrwView.Rows(List_rowi).Cells(2).Value '结构树，图纸文件路径
+            For Each List_row As DataGridViewRow In DrwRows(SelOnly)
+                dstPath = List_row.Cells(2).Value '结构树，图纸文件路径
                 srcName = GetLeftStr2(dstPath, "\", 0) + "\"
                 dstName = GetRightStr2(dstPath, "\", 0)
                 dstName = GetLeftStr2(dstName, ".", 0)
@@ -495,7 +492,7 @@ Partial Public Class AutoWorks
                     ' as they are.
                     System.IO.File.Copy(dstName, dstPath, True)
                 End If
-            Next List_rowi
+            Next List_row
         Catch ex As Exception
             MsgBox(ex.Message + vbCrLf + "Err: CopyNewDrw")
         End Try

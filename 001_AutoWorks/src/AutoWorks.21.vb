@@ -352,24 +352,29 @@ Partial Public Class AutoWorks
         If ShowSubTree.Checked Then g_SubTreeDrw = Drw Else g_TreeDrw = Drw
     End Sub
 
+    '图纸列表（高级管理中为 DataGridViewFiles5，否则 DataGridViewProd5）的行（SelOnly：有选中单元格的行）
+    Private Function DrwRows(ByVal SelOnly As Boolean) As DataGridViewRow()
+        Dim DrwView As DataGridView = If(TabControlMain.SelectedTab Is TabPageAdv, DataGridViewFiles5, DataGridViewProd5)
+        Return DrwView.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not SelOnly OrElse r.Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected)).ToArray()
+    End Function
+
     '更新全部图纸（SelOnly：列表中选中的图纸）：逐个打开、重建、保存并关闭
     Private Sub RebuildDrw(Optional ByVal SelOnly As Boolean = False)
         Try
-            Dim DrwView As DataGridView = If(TabControlMain.SelectedTab Is TabPageAdv, DataGridViewFiles5, DataGridViewProd5)
             Dim DrwState As String = GetLanguage("5-已更新", "STR001014")
             Dim error0, warning0 As Integer
             If swApp Is Nothing Then ConnectSldWorks(True)
             If swApp Is Nothing Then Exit Sub
-            For i As Integer = 0 To DrwView.Rows.Count - 1
-                Dim sFilePath As String = DrwView.Rows(i).Cells(2).Value
-                If sFilePath <> "" And (Not SelOnly OrElse DrwView.Rows(i).Cells.Cast(Of DataGridViewCell).Any(Function(c) c.Selected)) Then
+            For Each row As DataGridViewRow In DrwRows(SelOnly)
+                Dim sFilePath As String = row.Cells(2).Value
+                If sFilePath <> "" Then
                     swModel = swApp.OpenDoc7(swApp.GetOpenDocSpec(sFilePath))
                     If swModel IsNot Nothing Then
                         swModel.ForceRebuild3(False)
                         swModel.Save3(swSaveAsOptions_e.swSaveAsOptions_Silent, error0, warning0)
                         swApp.CloseDoc(sFilePath)
-                        DrwView.Rows(i).Cells(4).Value = DrwState
-                        DrwView.Rows(i).Cells(4).Style.BackColor = Color.MintCream
+                        row.Cells(4).Value = DrwState
+                        row.Cells(4).Style.BackColor = Color.MintCream
                     End If
                 End If
             Next
