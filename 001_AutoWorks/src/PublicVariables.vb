@@ -12,7 +12,7 @@ Public Module PublicVariables
     Public G_MainPage As String = My.Settings.MainPage
     Public G_MoreInfo As String = My.Settings.MoreInfo
     Public G_RegPage As String = ""
-    Public Email As String = "support@localhost"
+    Public Email As String = "info@mailhost.example"
     Public G_SOFT_ID As String = ""
     Public G_CompanyName As String = ""
     Public G_MCID As String = ""

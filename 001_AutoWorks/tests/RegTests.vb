@@ -86,6 +86,6 @@ Public Class RegTests
         Finally
             Environment.SetEnvironmentVariable("PATH", oldPath)
         End Try
-        Assert.Equal({AW.G_MoreInfo, AW.G_MainPage, AW.G_MoreInfo, "mailto:" & AW.Email}, File.ReadAllLines(log))
+        Assert.Equal({AW.G_MoreInfo, AW.G_MainPage, AW.G_MoreInfo, "mailto:info@mailhost.example"}, File.ReadAllLines(log))
     End Sub
 End Class
