@@ -80,9 +80,9 @@ Partial Public Class AutoWorks
             Me.WindowState = FormWindowState.Normal '先设为常规状态
             Me.Top = 0
             Me.Left = -5
-            ' For a 1920-wide work area this gives Left 1233 and Width 1344.
+            ' For a 1920-wide work area this gives Left 1233 and Width 687, up to the right edge.
             Me.Left = w * 0.65 - 15
-            Me.Width = w * 0.7
+            Me.Width = w * 0.35 + 15
             Me.Height = h
             Me.WindowState = FormWindowState.Normal
         Catch ex As Exception
