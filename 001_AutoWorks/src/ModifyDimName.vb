@@ -42,7 +42,7 @@ Public Class ModifyDimName
 
             LAB008001.Text = GetLanguage(LAB008001.Text, "LAB008001")
             CheckBoxModel.Text = GetLanguage(CheckBoxModel.Text, "CHK008001")
-            CheckBoxExcel.Text = GetLanguage(CheckBoxExcel.Text, "CHK008001")
+            CheckBoxExcel.Text = GetLanguage(CheckBoxExcel.Text, "CHK008002")
 
         Catch ex As Exception
             MsgBox(ex.Message)

@@ -75,6 +75,12 @@ Public Class PackTests
         Assert.False(Form.CheckBoxPack.Checked)
         Assert.False(G_PackSettings)
         Assert.Equal("P-", G_Prefix)
+
+        ' A registered user's cleared library choice stands when OK is pressed again.
+        G_RegOK = True : G_PackLib = False
+        Dialogs.OnDialog = Sub(f) TryCast(f, Global.AutoWorks.PackSettings)?.btnOK.PerformClick()
+        Form.CheckBoxPack.Checked = True
+        Assert.False(G_PackLib)
     End Sub
 
     <Fact>

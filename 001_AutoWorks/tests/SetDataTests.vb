@@ -126,8 +126,19 @@ Public Class SetDataTests
         SetData(2)
         Assert.Equal("ModifyDimName", Dialogs.Texts.Last())
         Assert.DoesNotContain("Length", Text("PLATE.SLDPRT"))
-        Dialogs.OnDialog = Sub(f) If TypeOf f Is Global.AutoWorks.ModifyDimName Then CType(f, Global.AutoWorks.ModifyDimName).btnOK.PerformClick()
+        ' With a language set, each box shows its own caption.
+        Global.AutoWorks.G_Language = {{""}}
+        Global.AutoWorks.G_Languages = {{"CHK008001", "Model"}, {"CHK008002", "Workbook"}}
+        Dim captions = ""
+        Dialogs.OnDialog = Sub(f)
+                               Dim d = TryCast(f, Global.AutoWorks.ModifyDimName)
+                               If d Is Nothing Then Return
+                               captions = d.CheckBoxModel.Text & "|" & d.CheckBoxExcel.Text
+                               d.btnOK.PerformClick()
+                           End Sub
         SetData(2)
+        Global.AutoWorks.G_Language = Nothing : Global.AutoWorks.G_Languages = Nothing
+        Assert.Equal("Model|Workbook", captions)
         Assert.Contains("参数文件中更正了【1】个参数全名，" & vbCrLf & "模型中修改了【1】个尺寸名称。", Dialogs.Texts)
         Assert.Contains("Dim Length = 0.2", Text("PLATE.SLDPRT"))
         Using wb As New ClosedXML.Excel.XLWorkbook(book)
