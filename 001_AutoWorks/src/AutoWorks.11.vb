@@ -29,7 +29,7 @@ Partial Public Class AutoWorks
         End If
 
         ' //检查写入目的地址
-        Dim XLAPP As New Microsoft.Office.Interop.Excel.Application
+        Dim XLAPP As Microsoft.Office.Interop.Excel.Application = Nothing
         Dim XLAPPMARCO As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim XLAPPSheet As Microsoft.Office.Interop.Excel.Worksheet = Nothing
         Dim XLAPPSheetPara As Microsoft.Office.Interop.Excel.Worksheet = Nothing
@@ -329,8 +329,7 @@ Partial Public Class AutoWorks
             DimsProgressBar4.Visible = False
         Catch ex As Exception
             ' On any error Excel is quit without saving, so no output file is produced.
-            XLAPP.DisplayAlerts = False
-            XLAPP.Quit()
+            If XLAPP IsNot Nothing Then XLAPP.DisplayAlerts = False : XLAPP.Quit()
             MsgBox(ex.Message & vbCrLf & "Err: WriteExcel")
 
         End Try

@@ -58,7 +58,7 @@ Partial Public Class AutoWorks
         ProgressBarDim.Value = 1
 
 
-        Dim newExcel As New Excel.Application
+        Dim newExcel As Excel.Application = Nothing
         Dim newWB As Excel.Workbook = Nothing
         Dim newWS As Excel.Worksheet = Nothing
         Dim newWS1 As Excel.Worksheet = Nothing
@@ -560,6 +560,8 @@ Partial Public Class AutoWorks
             End If
         Catch ex As Exception
             g_ReadOK = False
+            If newWB IsNot Nothing Then newWB.Close()
+            If newExcel IsNot Nothing Then newExcel.Quit()
             MsgBox(ex.Message & vbCrLf & "Err: ReadExcel-" & Err)
             DimsProgressBar4.Visible = False
             ProgressBarDim.Visible = False

@@ -32,7 +32,7 @@ Partial Public Class AutoWorks
         msgStr = GetLanguage(msgStr, "MSG001087")
         If MsgBox(msgStr, MsgBoxStyle.YesNo) <> vbYes Then Exit Sub
 
-        Dim excelAppP As New Microsoft.Office.Interop.Excel.Application
+        Dim excelAppP As Microsoft.Office.Interop.Excel.Application = Nothing
         Dim excelBookP As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim excelSheetP As Microsoft.Office.Interop.Excel.Worksheet = Nothing
 
@@ -173,8 +173,7 @@ Partial Public Class AutoWorks
             End If
             TabControlProd.SelectedTab = TAB001002
         Catch ex As Exception
-            excelAppP.DisplayAlerts = False
-            excelAppP.Quit()
+            If excelAppP IsNot Nothing Then excelAppP.DisplayAlerts = False : excelAppP.Quit()
             MsgBox(ex.Message + vbCrLf + "Err: RefreshPara")
         End Try
     End Sub

@@ -361,8 +361,8 @@ Partial Public Class AutoWorks
             End If
 
             ' The raw texts are compared, not the normalised g_ProdPath. Any product path
-            ' containing the library path as a substring is rejected.
-            If InStr(S_ProdPath.Text, S_ModlibPath.Text) <> 0 Then
+            ' containing the library path as a folder is rejected.
+            If InStr(S_ProdPath.Text & "\", S_ModlibPath.Text & "\") <> 0 Then
                 msgStr = "模块库目录不能是产品目录的上级目录。如果不设库目录，请留空。" : msgStr = GetLanguage(msgStr, "MSG001098") : MsgBox(msgStr)
                 Exit Sub
             End If

@@ -43,7 +43,7 @@ Partial Public Class AutoWorks
             Exit Sub
         End If
 
-        Dim xlApp As New Excel.Application
+        Dim xlApp As Excel.Application = Nothing
         Dim xlSheet As Excel.Worksheet = Nothing
         Dim xlBook As Excel.Workbook = Nothing
         Try
@@ -173,6 +173,8 @@ Partial Public Class AutoWorks
             xlApp = Nothing
             g_ReadOK = True
         Catch ex As Exception
+            If xlBook IsNot Nothing Then xlBook.Close()
+            If xlApp IsNot Nothing Then xlApp.Quit()
             MsgBox(ex.Message & vbCrLf & "Err: ReadExcel_Prod")
         End Try
     End Sub

@@ -361,6 +361,7 @@ Partial Public Class AutoWorks
             End If
 
             If tempList Is Nothing Then
+                DimsProgressBar4.Visible = False
                 Exit Sub
             End If
 
@@ -416,6 +417,7 @@ Partial Public Class AutoWorks
             msgStr = Replace(msgStr, "$#3#$", xTime)
             MsgBox(msgStr)
         Catch err As Exception
+            DimsProgressBar4.Visible = False
             MsgBox(err.Message & vbCrLf & "Err: btnGetAllDims")
         End Try
     End Sub
@@ -519,7 +521,7 @@ Partial Public Class AutoWorks
     ''' <summary>
     ''' Loads the tree rows into DataGridViewFiles2 and the property rows into DataGridViewFiles3.
     ''' If tempList is Nothing, UBound throws after grid 2 is cleared, and the exception is
-    ''' swallowed.
+    ''' shown.
     ''' </summary>
     Private Sub SetConfigPropFromExcel()
         Try
@@ -564,6 +566,7 @@ Partial Public Class AutoWorks
             DataGridViewFiles3.AllowUserToAddRows = False
 
         Catch err As Exception
+            MsgBox(err.Message & vbCrLf & "Err: SetConfigPropFromExcel")
         End Try
     End Sub
 
@@ -596,13 +599,15 @@ Partial Public Class AutoWorks
 
             Dim spec As DocumentSpecification
             spec = swApp.GetOpenDocSpec(sFilePath)
-            swModel = swApp.OpenDoc7(spec)
-
-            ' The status is written whatever OpenDoc7 returns. Only an exception skips it, and
-            ' that exception is swallowed.
+            Dim drwModel As ModelDoc2 = swApp.OpenDoc7(spec)
+            ' The status is written only when the drawing opened; otherwise swModel keeps its
+            ' document.
+            If drwModel Is Nothing Then Exit Sub
+            swModel = drwModel
             DataGridViewFiles5.Rows(DrwIndex).Cells(4).Value = DrwState
             DataGridViewProd5.Rows(DrwIndex).Cells(4).Value = DrwState
         Catch err As Exception
+            MsgBox(err.Message & vbCrLf & "Err: ToolStripMenuItem1")
         End Try
     End Sub
 
@@ -639,11 +644,13 @@ Partial Public Class AutoWorks
 
             Dim spec As DocumentSpecification
             spec = swApp.GetOpenDocSpec(sFilePath)
-            swModel = swApp.OpenDoc7(spec)
-
+            Dim drwModel As ModelDoc2 = swApp.OpenDoc7(spec)
+            If drwModel Is Nothing Then Exit Sub
+            swModel = drwModel
             DataGridViewFiles5.Rows(DrwIndex).Cells(4).Value = DrwState
             DataGridViewProd5.Rows(DrwIndex).Cells(4).Value = DrwState
         Catch err As Exception
+            MsgBox(err.Message & vbCrLf & "Err: ToolStripMenuItemM1")
         End Try
     End Sub
 

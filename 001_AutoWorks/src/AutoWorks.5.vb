@@ -86,9 +86,9 @@ Partial Public Class AutoWorks
         If Dir(ProdPath) <> "" Then
             Dim XLSprocess As Boolean = False
             Dim XLSApp As String = S_ExcelPath.Text
-            ' When this name starts with "XLS", the file opens through its shell association.
+            ' When the extension starts with "XLS", the file opens through its shell association.
             ' Otherwise Excel is launched with /e.
-            If Strings.Left(GetRightStr2(ProdPath, "\", 0), 3).ToUpper = "XLS" Then
+            If Strings.Left(GetRightStr2(ProdPath, ".", 0), 3).ToUpper = "XLS" Then
                 XLSprocess = True
             End If
             If Not XLSprocess Then
@@ -110,7 +110,7 @@ Partial Public Class AutoWorks
             If XLSprocess Then
                 ShellExecute(Me.Handle.ToInt32, "open", ProdPath, ProdPath, 1, 3)
             Else
-                ShellExecute(Me.Handle.ToInt32, "open", XLSApp, "/e " & ProdPath, 1, 3)
+                ShellExecute(Me.Handle.ToInt32, "open", XLSApp, "/e """ & ProdPath & """", 1, 3)
             End If
         Else
             msgStr = "参数文件【" & ProdPath & "】不存在。"
@@ -121,8 +121,8 @@ Partial Public Class AutoWorks
         End If
     End Sub
     Private Sub CleanExcelDocPass(ByVal doc As String)
+        Dim objExcel As Excel.Application = Nothing
         Try
-            Dim objExcel As Excel.Application = New Excel.ApplicationClass
             objExcel = CreateObject("Excel.Application")
             ' Suppressing alerts stops SaveAs from asking before it overwrites the existing file
             ' at the same path.
@@ -138,6 +138,7 @@ Partial Public Class AutoWorks
             ObjWBook.Close()
             objExcel.Quit()
         Catch ex As Exception
+            If objExcel IsNot Nothing Then objExcel.DisplayAlerts = False : objExcel.Quit()
             MsgBox(ex.Message)
         End Try
     End Sub

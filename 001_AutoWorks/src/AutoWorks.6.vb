@@ -173,7 +173,7 @@ Partial Public Class AutoWorks
             SQL = "Select ID, LangText From SK_LanguageTips WHERE (LangType = '" & S_Language.Text.Replace("'", "''") & "')"
             DT = QuerySQLite(SQL, "")
             Err = 3
-            If DT.Rows.Count = 0 Then
+            If DT Is Nothing OrElse DT.Rows.Count = 0 Then
 
             Else
                 ReDim G_LanguageTips(0 To DT.Rows.Count - 1, 0 To 1)
@@ -187,7 +187,7 @@ Partial Public Class AutoWorks
             SQL = "Select ID, LangText From SK_LanguageMax WHERE (LangType = '" & S_Language.Text.Replace("'", "''") & "')"
             DT = QuerySQLite(SQL, "")
             Err = 4
-            If DT.Rows.Count = 0 Then
+            If DT Is Nothing OrElse DT.Rows.Count = 0 Then
 
             Else
                 ReDim G_LanguageMax(0 To DT.Rows.Count - 1, 0 To 1)

@@ -107,7 +107,7 @@ Partial Public Class AutoWorks
             Exit Sub
         End If
 
-        Dim my_Excel As Excel.Application = New Excel.ApplicationClass()
+        Dim my_Excel As Excel.Application = Nothing
         Dim my_Workbooks As Excel.Workbook = Nothing
         Dim my_Worksheet As Excel.Worksheet = Nothing
         Dim FileName As String
@@ -153,8 +153,7 @@ Partial Public Class AutoWorks
             ' i and row i + 3 share an ID.
             If Col > 0 Then
                 Col = UBound(oRangeArray, 2) + 1
-                ' When no rows are found G_Language keeps its earlier contents and g_ReadOK is
-                ' still set.
+                ' When no rows are found g_ReadOK stays False and nothing is imported.
                 ReDim G_Language(2 * Col - 1, 3)
                 For i = 0 To Col - 1
                     G_Language(i, 0) = oRangeArray(0, i)
@@ -167,9 +166,11 @@ Partial Public Class AutoWorks
                     G_Language(i + Col, 2) = oRangeArray(3, i)
                     G_Language(i + Col, 3) = oRangeArray(4, i)
                 Next
+                g_ReadOK = True
             End If
-            g_ReadOK = True
         Catch ex As Exception
+            If my_Workbooks IsNot Nothing Then my_Workbooks.Close()
+            If my_Excel IsNot Nothing Then my_Excel.Quit()
             MsgBox(ex.Message & vbCrLf & "Err: ReadExcel_Lang")
         End Try
     End Sub

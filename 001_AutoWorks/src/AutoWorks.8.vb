@@ -164,6 +164,7 @@ Partial Public Class AutoWorks
                                         Exit Sub
                                     End If
                                     ThisDocName = GetRightStr2(swModel.GetPathName(), "\", 0).ToUpper()
+                                    strConfName2 = swModel.ConfigurationManager.ActiveConfiguration.Name
                                 End While
                             Else
                                 Err = "D3-" & i
@@ -487,9 +488,10 @@ Partial Public Class AutoWorks
                             ' Val stops at the first character it cannot read, so a cell of
                             ' "25(0.1/-0.05)" sets the dimension to 25 and the bracketed part is
                             ' ignored here.
+                            swDim = swModel.Parameter(ThisDimName)
                             swDim.Value = Val(DataView.Rows(i).Cells(4).Value)
                             bRet = swModel.Extension.SelectByID2(DataView.Rows(i).Cells(2).Value, "DIMENSION", 0, 0, 0, False, 0, Nothing, 0)
-                            bRet = swModel.EditDimensionProperties2(2, TolerArr(1), TolerArr(2), "", "", False, 4, 4, True, 12, 12, "<MOD-DIAM>", "", True, "", "", False)
+                            bRet = swModel.EditDimensionProperties2(2, TolerArr(1), TolerArr(2), "", "", False, 4, 4, True, 12, 12, "", "", True, "", "", False)
                             intSupNo = intSupNo + 1
                         End If
                     End If

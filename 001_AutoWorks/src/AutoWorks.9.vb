@@ -173,8 +173,8 @@ Partial Public Class AutoWorks
                 End If
                 If g_SW_Revision14 Then
                     ' The toolbox check reads cModeldoc2.Extension, which is reached here only for
-                    ' components without the suppressed marker.
-                    If InStr(Tree(i, Info_Note), "压") = 0 Then
+                    ' components without the suppressed marker whose model is loaded.
+                    If InStr(Tree(i, Info_Note), "压") = 0 And cModeldoc2 IsNot Nothing Then
                         nModelDocExtension = cModeldoc2.Extension
                         If nModelDocExtension.ToolboxPartType = swToolboxPartType_e.swToolboxStandardComponent Then
                             Tree(i, Info_Note) = Tree(i, Info_Note) & "标"
@@ -182,9 +182,9 @@ Partial Public Class AutoWorks
                     End If
                 End If
 
-                ' Suppressed components are not read through cModeldoc2. Their properties are
-                ' filled only when S_Suppress is checked, by opening the file.
-                If InStr(Tree(i, Info_Note), "压") Or Tree(i, Info_Comp) = "" Then
+                ' Suppressed and lightweight components are not read through cModeldoc2. Their
+                ' properties are filled only when S_Suppress is checked, by opening the file.
+                If InStr(Tree(i, Info_Note), "压") Or Tree(i, Info_Comp) = "" Or cModeldoc2 Is Nothing Then
                     Tree(i, Just_Path) = Component.GetPathName
                     Tree(i, Info_Path) = GetRightStr2(Tree(i, Just_Path), "\", 0).ToUpper
                     Tree(i, Info_Cfg) = Component.ReferencedConfiguration

@@ -73,6 +73,12 @@ Public Class GetDataTests
         Assert.Equal({"PLATE-1<Default>", "SUB-1<Default>"}, Texts(Form.TreeViewTree.Nodes(0).Nodes))
         Assert.Empty(Form.TreeViewTree.Nodes(0).Nodes(1).Nodes)
         Assert.Equal(3, Form.DataGridViewFiles2.Rows.Count)
+
+        ' A lightweight component (its model not loaded) is listed from the component itself.
+        Model("LITE.SLDASM", "[Component PLATE-1]", "Path = PLATE.SLDPRT", "State = lightweight", "[Component BOLT-1]", "Path = BOLT.SLDPRT")
+        Open("LITE.SLDASM")
+        GetData(0)
+        Assert.Equal({"LITE", "LITE\BOLT-1", "LITE\PLATE-1"}, Column(Form.DataGridViewFiles2, 1))
     End Sub
 
     <Fact>

@@ -544,9 +544,9 @@ Namespace SolidWorks.Interop.sldworks
             End Set
         End Property
 
-        ' Nothing while suppressed or without its file.
+        ' Nothing while suppressed or lightweight, or without its file.
         Public Function GetModelDoc2() As Object
-            Return If(IsSuppressed(), Nothing, LoadDoc(Rec.Path))
+            Return If(IsSuppressed() OrElse Rec.States.Contains("lightweight"), Nothing, LoadDoc(Rec.Path))
         End Function
 
         Public Function GetChildren() As Object
