@@ -112,6 +112,13 @@ Public Class SetDataTests
         Assert.Contains("修改了【2】个参数值。" & vbCrLf & "压缩了【0】个草图/特征。", Dialogs.Texts)
         Assert.Contains("Dim D1 = 0.25", Text("PLATE.SLDPRT"))
         Assert.Contains("Dim D1 = 0.06", Text("BOX.SLDPRT"))
+        ' A tolerance row edits the dimension of its own document.
+        Global.AutoWorks.G_RegEdition(2) = True
+        Form.DataGridViewFiles4.Rows(1).Cells(1).Value = "[TOL.EDIT]"
+        Form.DataGridViewFiles4.Rows(1).Cells(4).Value = "70(0.1/-0.05)"
+        SetData(5)
+        Assert.Contains("Dim D1 = 0.07 tolerance 2 0.0001 -5E-05", Text("BOX.SLDPRT"))
+        Assert.Contains("Dim D1 = 0.25", Text("PLATE.SLDPRT"))
         SetData(3)
         Assert.Contains("[Component PLATE-1]" & vbLf & "Path = PLATE.SLDPRT" & vbLf & "Configuration = Long", Text("TOP.SLDASM").Replace(vbCr, ""))
     End Sub
