@@ -38,7 +38,7 @@ Public Class ModifyDimName
         '设定窗体语言
         Try
             ' Without a language, the designer labels stay.
-            If G_Language Is Nothing Then Exit Sub
+            If G_Languages Is Nothing Then Exit Sub
 
             LAB008001.Text = GetLanguage(LAB008001.Text, "LAB008001")
             CheckBoxModel.Text = GetLanguage(CheckBoxModel.Text, "CHK008001")

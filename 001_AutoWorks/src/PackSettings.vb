@@ -54,7 +54,7 @@ Public Class PackSettings
 
     Private Sub SetLanguage()
         Try
-            If G_Language Is Nothing Then Exit Sub
+            If G_Languages Is Nothing Then Exit Sub
 
             GRP007001.Text = GetLanguage(GRP007001.Text, "GRP007001")
             GRP007002.Text = GetLanguage(GRP007002.Text, "GRP007002")

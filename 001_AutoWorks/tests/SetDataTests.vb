@@ -134,7 +134,6 @@ Public Class SetDataTests
         Assert.Equal("ModifyDimName", Dialogs.Texts.Last())
         Assert.DoesNotContain("Length", Text("PLATE.SLDPRT"))
         ' With a language set, each box shows its own caption.
-        Global.AutoWorks.G_Language = {{""}}
         Global.AutoWorks.G_Languages = {{"CHK008001", "Model"}, {"CHK008002", "Workbook"}}
         Dim captions = ""
         Dialogs.OnDialog = Sub(f)
@@ -144,7 +143,7 @@ Public Class SetDataTests
                                d.btnOK.PerformClick()
                            End Sub
         SetData(2)
-        Global.AutoWorks.G_Language = Nothing : Global.AutoWorks.G_Languages = Nothing
+        Global.AutoWorks.G_Languages = Nothing
         Assert.Equal("Model|Workbook", captions)
         Assert.Contains("参数文件中更正了【1】个参数全名，" & vbCrLf & "模型中修改了【1】个尺寸名称。", Dialogs.Texts)
         Assert.Contains("Dim Length = 0.2", Text("PLATE.SLDPRT"))
