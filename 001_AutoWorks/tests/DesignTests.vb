@@ -170,18 +170,13 @@ Public Class DesignTests
         Assert.Empty(Prod4())
         Global.AutoWorks.G_RegOK = True
         Global.AutoWorks.G_RegEdition(3) = True
-        ' The workbook opens through its association (xdg-open): a script of the test's own records it.
-        File.WriteAllText(Path.Combine(Dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" > """ & Dir & "/opened""" & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(Dir, "xdg-open")).WaitForExit()
-        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", Dir & ":" & oldPath)
-        Form.TSM001001.PerformClick()
-        Environment.SetEnvironmentVariable("PATH", oldPath)
+        ' The workbook opens through its association (xdg-open).
+        Dim log = WithXdgOpen(Sub() Form.TSM001001.PerformClick())
         For i = 1 To 50
-            If File.Exists(Path.Combine(Dir, "opened")) Then Exit For
+            If File.Exists(log) Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal((Prod & "/阀门/Q41F.xlsx").Replace("\", "/"), File.ReadAllText(Path.Combine(Dir, "opened")).Trim())
+        Assert.Equal((Prod & "/阀门/Q41F.xlsx").Replace("\", "/"), File.ReadAllText(log).Trim())
         Form.S_ReadExcelFirst.Checked = False
         Form.S_TreeFromPara.Checked = False
         Form.btnProdOK.PerformClick()

@@ -84,6 +84,22 @@ Public MustInherit Class FormTest
         Return GetType(Global.AutoWorks.AutoWorks).GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form, args)
     End Function
 
+    ' Runs the action with a script of the test's own as xdg-open (the ShellExecute stand-in's opener), which
+    ' appends each call's arguments as a line to the log it returns.
+    Protected Function WithXdgOpen(action As Action) As String
+        Dim log = Path.Combine(Dir, "opened.txt")
+        File.WriteAllText(Path.Combine(Dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$@"" >> """ & log & """" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(Dir, "xdg-open")).WaitForExit()
+        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
+        Environment.SetEnvironmentVariable("PATH", Dir & ":" & oldPath)
+        Try
+            action()
+        Finally
+            Environment.SetEnvironmentVariable("PATH", oldPath)
+        End Try
+        Return log
+    End Function
+
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
         Dialogs.Dispose()
         Form.Close()

@@ -62,30 +62,23 @@ Public Class RegTests
         Assert.IsType(Of AW.RegPage)(page)
         Assert.Equal(AW.G_SOFT_ID, page.Controls.Find("TextSoftID", True)(0).Text)
         Assert.StartsWith(AW.My.Settings.RegServer, AW.G_RegPage)
-        ' Web pages open through xdg-open: a script of the test's own records them.
-        Dim log = Path.Combine(Dir, "opened.txt")
-        File.WriteAllText(Path.Combine(Dir, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> " & log & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(Dir, "xdg-open")).WaitForExit()
-        Dim oldPath = Environment.GetEnvironmentVariable("PATH")
-        Environment.SetEnvironmentVariable("PATH", Dir & ":" & oldPath)
-        Try
-            GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.LinkMore, {New LinkLabelLinkClickedEventArgs(Form.LinkMore.Links(0))})
-            Click(Form.logo3)
-            AW.G_SksInfo = "通知"
-            Using notice As New AW.MelvoViaSoft
-                notice.Show()
-                Assert.Equal("通知", notice.RichTextInfo.Text)
-                Dim link = notice.LinkAdv
-                GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
-            End Using
-            Click(page.Controls.Find("Label1", True)(0))
-            Dim t = Now
-            While (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < 4) And (Now - t).TotalSeconds < 10
-                Threading.Thread.Sleep(100)
-            End While
-        Finally
-            Environment.SetEnvironmentVariable("PATH", oldPath)
-        End Try
+        ' Web pages open through xdg-open.
+        Dim log = WithXdgOpen(Sub()
+                                  GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form.LinkMore, {New LinkLabelLinkClickedEventArgs(Form.LinkMore.Links(0))})
+                                  Click(Form.logo3)
+                                  AW.G_SksInfo = "通知"
+                                  Using notice As New AW.MelvoViaSoft
+                                      notice.Show()
+                                      Assert.Equal("通知", notice.RichTextInfo.Text)
+                                      Dim link = notice.LinkAdv
+                                      GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
+                                  End Using
+                                  Click(page.Controls.Find("Label1", True)(0))
+                              End Sub)
+        Dim t = Now
+        While (Not File.Exists(log) OrElse File.ReadAllLines(log).Length < 4) And (Now - t).TotalSeconds < 10
+            Threading.Thread.Sleep(100)
+        End While
         Assert.Equal({AW.G_MoreInfo, AW.G_MainPage, AW.G_MoreInfo, "mailto:info@mailhost.example"}, File.ReadAllLines(log))
     End Sub
 End Class
