@@ -113,12 +113,13 @@ Partial Public Class AutoWorks
 
     ''' <summary>
     ''' Declare without Ansi or Unicode marshals strings as ANSI, which matches the ShellExecuteA
-    ''' entry point named in the alias. A result above 32 means the call succeeded, and 32 or less
-    ''' is an error code.
+    ''' entry point named in the alias. The file and its parameters are only read, so they go in as
+    ''' plain strings and are not copied back. A result above 32 means the call succeeded, and 32 or
+    ''' less is an error code.
     ''' </summary>
     Private Declare Function ShellExecute Lib "shell32.dll" Alias _
                                 "ShellExecuteA" (ByVal hwnd As Integer, ByVal lpOperation As String, _
-                                                 ByVal lpFile As String, ByVal lpParameters As String, _
+                                                 <MarshalAs(UnmanagedType.LPStr)> ByVal lpFile As String, <MarshalAs(UnmanagedType.LPStr)> ByVal lpParameters As String, _
                                                  ByVal lpDirectory As String, ByVal nShowCmd As Integer) _
                                             As Long
 

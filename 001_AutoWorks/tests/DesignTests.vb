@@ -189,6 +189,16 @@ Public Class DesignTests
         Form.TSM001003.PerformClick()
         Assert.Contains("模型已经加载过，您确定要再次加载？", Dialogs.Texts)
         Assert.True(Field("g_LoadOK"))
+        ' The trial example's workbook: a path whose UTF-8 bytes are longer than its characters.
+        Global.AutoWorks.G_ComProd = Global.AutoWorks.G_EX_SK
+        [Call]("ShowProdData")
+        Trial()
+        WithXdgOpen(Sub() Form.TSM001001.PerformClick())
+        For i = 1 To 50
+            If File.ReadAllLines(log).Length = 2 Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal(Prod & "/机架/支架/支架参数.xlsx", File.ReadAllLines(log).Last())
     End Sub
 
     <Fact>
