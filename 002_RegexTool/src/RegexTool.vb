@@ -1,12 +1,12 @@
 Imports System.Text.RegularExpressions
 
 Public Class RegexTool
-    Private Sub Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub RegexTool_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         FitDGView()
         ' Detaching the page removes the tab from TabControlRegex so it is not shown.
         UsageExample.Parent = Nothing
-        ' Rows are filled by fixed index after each Add, so the grid must start empty and without
-        ' the new-row placeholder.
+        ' Rows are filled by fixed index after each Add, so the grid must start empty. With
+        ' AllowUserToAddRows off, no empty new-row line follows the last row.
         DataGridViewRegex.Rows.Clear()
         DataGridViewRegex.AllowUserToAddRows = False
         DataGridViewRegex.AutoSizeRowsMode = DataGridViewAutoSizeRowsMode.DisplayedCellsExceptHeaders
@@ -49,10 +49,10 @@ Public Class RegexTool
             Dim regCount As Integer = -1
             Dim regIndex As Integer = 0
             Dim regLenStr As Integer = 0
-            Dim regLenPat As Integer = 0
+            Dim regLenMatch As Integer = 0
             Dim regStr As String = ""
-            Dim regstr1 As String = ""
-            Dim regstr2 As String = ""
+            Dim regLeft As String = ""
+            Dim regRight As String = ""
             ' Val yields 0 for an empty or non-numeric box, so a blank count keeps the replace-all
             ' output.
             Dim ReplaceN As Integer = Val(ReplaceCount.Text)
@@ -80,7 +80,7 @@ Public Class RegexTool
                 End If
                 ' Replace-all is written first and stays as the result unless ReplaceN is from 1
                 ' to regCount, in which case the Nth-only result below replaces it.
-                ReplaceOut.Text = Regex.Replace(Input.Text, Pattern.Text, ReplaceStr.Text).ToString
+                ReplaceOut.Text = Regex.Replace(Input.Text, Pattern.Text, ReplaceStr.Text)
                 If ReplaceN > regCount Then
                     MsgBox("输入数据超出总匹配次数【" & regCount & "】，输入无效。")
                 Else
@@ -91,12 +91,12 @@ Public Class RegexTool
                         ' With the default input, pattern and "-", N=2 picks "54321A" at index 10:
                         ' left 10 chars "S1A23A321B", skip 6 to index 16, right 20-16=4 chars
                         ' "123A", giving "S1A23A321B-123A".
-                        regLenPat = Len(Regex.Matches(Input.Text, Pattern.Text).Item(Val(ReplaceCount.Text) - 1).Value())
+                        regLenMatch = Len(Regex.Matches(Input.Text, Pattern.Text).Item(Val(ReplaceCount.Text) - 1).Value())
                         regIndex = Regex.Matches(Input.Text, Pattern.Text).Item(ReplaceN - 1).Index()
-                        regstr1 = Strings.Left(Input.Text, regIndex)
-                        regIndex = regIndex + regLenPat
-                        regstr2 = Strings.Right(Input.Text, regLenStr - regIndex)
-                        ReplaceOut.Text = regstr1 + ReplaceStr.Text + regstr2
+                        regLeft = Strings.Left(Input.Text, regIndex)
+                        regIndex = regIndex + regLenMatch
+                        regRight = Strings.Right(Input.Text, regLenStr - regIndex)
+                        ReplaceOut.Text = regLeft + ReplaceStr.Text + regRight
                     End If
                 End If
             Else
