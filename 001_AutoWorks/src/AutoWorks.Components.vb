@@ -15,19 +15,19 @@ Partial Public Class AutoWorks
         Dim Component As Component2
         Dim cModeldoc2 As ModelDoc2
         Dim nModelDocExtension As ModelDocExtension = Nothing
-        Dim customPropMaterial As CustomPropertyManager
+        Dim customPropMgr As CustomPropertyManager
         Dim cfgMgr As ConfigurationManager
         Dim cfgNames() As String
         Dim valOut As String = ""
         Dim PDMNum As String = S_Number.Text
         Dim PDMName As String = S_Name.Text
         Dim PDMType As String = S_Type.Text
-        Dim novaja As String = S_Material.Text
+        Dim PDMMaterial As String = S_Material.Text
 
         Dim PDMNumVal As String = ""
         Dim PDMNameVal As String = ""
         Dim PDMTypeVal As String = ""
-        Dim novajaVal As String = ""
+        Dim PDMMaterialVal As String = ""
 
         g_TreeValid = True
 
@@ -88,39 +88,38 @@ Partial Public Class AutoWorks
             Tree(0, Inst_Info) = ""
             Tree(0, Info_Cfg) = cfgMgr.ActiveConfiguration.Name
 
-            customPropMaterial = swModel.Extension.CustomPropertyManager(Tree(0, Info_Cfg))
-            customPropMaterial.Get2(PDMName, valOut, PDMNameVal)
-            customPropMaterial.Get2(PDMNum, valOut, PDMNumVal)
-            customPropMaterial.Get2(PDMType, valOut, PDMTypeVal)
-            customPropMaterial.Get2(novaja, valOut, novajaVal)
+            customPropMgr = swModel.Extension.CustomPropertyManager(Tree(0, Info_Cfg))
+            customPropMgr.Get2(PDMName, valOut, PDMNameVal)
+            customPropMgr.Get2(PDMNum, valOut, PDMNumVal)
+            customPropMgr.Get2(PDMType, valOut, PDMTypeVal)
+            customPropMgr.Get2(PDMMaterial, valOut, PDMMaterialVal)
 
             ' Each value missing from the active configuration is looked up again separately in
             ' the file-level ("") properties.
             If PDMNameVal = "" Then
-                customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                customPropMaterial.Get2(PDMName, valOut, PDMNameVal)
+                customPropMgr = swModel.Extension.CustomPropertyManager("")
+                customPropMgr.Get2(PDMName, valOut, PDMNameVal)
             End If
             If PDMNumVal = "" Then
-                customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                customPropMaterial.Get2(PDMNum, valOut, PDMNumVal)
+                customPropMgr = swModel.Extension.CustomPropertyManager("")
+                customPropMgr.Get2(PDMNum, valOut, PDMNumVal)
             End If
             If PDMTypeVal = "" Then
-                customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                customPropMaterial.Get2(PDMType, valOut, PDMTypeVal)
+                customPropMgr = swModel.Extension.CustomPropertyManager("")
+                customPropMgr.Get2(PDMType, valOut, PDMTypeVal)
             End If
-            If novajaVal = "" Then
-                customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                customPropMaterial.Get2(novaja, valOut, novajaVal)
+            If PDMMaterialVal = "" Then
+                customPropMgr = swModel.Extension.CustomPropertyManager("")
+                customPropMgr.Get2(PDMMaterial, valOut, PDMMaterialVal)
             End If
 
             Tree(0, Info_Cfgs) = Join(cfgNames, "|")
             Tree(0, Just_Path) = swModel.GetPathName
-            ' Columns 7 to 10 hold the PDM name, number, type and material. VERTRES is the
-            ' material column.
+            ' Columns 7 to 10 hold the PDM name, number, type and material.
             Tree(0, 7) = PDMNameVal 'Component PDM Name
             Tree(0, 8) = PDMNumVal 'Component PDM Number
             Tree(0, 9) = PDMTypeVal 'Component PDM Type
-            Tree(0, VERTRES) = novajaVal 'Component PDM Material
+            Tree(0, 10) = PDMMaterialVal 'Component PDM Material
 
             ' The bars start at 1 and end at UBound+1, which equals Maximum after the last row.
             BarGetTree.Maximum = UBound(Tree, 1) + 1
@@ -193,45 +192,45 @@ Partial Public Class AutoWorks
                     If S_Suppress.Checked = True Then
                         ' Instance suffixes between levels are stripped and separators turned back
                         ' into "/", because selection by ID uses the "/"-separated component name.
-                        g_thisDoc = Regex.Replace(Tree(i, Info_Comp), "<.*?>\\", "\").ToString
+                        g_thisDoc = Regex.Replace(Tree(i, Info_Comp), "<.*?>\\", "\")
                         g_thisDoc = GetLeftStr(g_thisDoc, "<", 1)
                         g_thisDoc = Replace(g_thisDoc, "\", "/")
                         g_thisDoc = DocNameString(g_thisDoc)
-                        swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+                        swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                         ' OpenCompFile makes the component's own file the active document, so
                         ' swModel is read again. The steps up to CloseDoc must run in this order
                         ' so that swModel is the assembly again for the next SelectByID2.
                         CObj(swModel).OpenCompFile()
                         swModel = swApp.ActiveDoc
                         cfgNames = swModel.GetConfigurationNames
-                        customPropMaterial = swModel.Extension.CustomPropertyManager(Tree(i, Info_Cfg))
-                        customPropMaterial.Get2(PDMName, valOut, PDMNameVal)
-                        customPropMaterial.Get2(PDMNum, valOut, PDMNumVal)
-                        customPropMaterial.Get2(PDMType, valOut, PDMTypeVal)
-                        customPropMaterial.Get2(novaja, valOut, novajaVal)
+                        customPropMgr = swModel.Extension.CustomPropertyManager(Tree(i, Info_Cfg))
+                        customPropMgr.Get2(PDMName, valOut, PDMNameVal)
+                        customPropMgr.Get2(PDMNum, valOut, PDMNumVal)
+                        customPropMgr.Get2(PDMType, valOut, PDMTypeVal)
+                        customPropMgr.Get2(PDMMaterial, valOut, PDMMaterialVal)
 
                         If PDMNameVal = "" Then
-                            customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                            customPropMaterial.Get2(PDMName, valOut, PDMNameVal)
+                            customPropMgr = swModel.Extension.CustomPropertyManager("")
+                            customPropMgr.Get2(PDMName, valOut, PDMNameVal)
                         End If
                         If PDMNumVal = "" Then
-                            customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                            customPropMaterial.Get2(PDMNum, valOut, PDMNumVal)
+                            customPropMgr = swModel.Extension.CustomPropertyManager("")
+                            customPropMgr.Get2(PDMNum, valOut, PDMNumVal)
                         End If
                         If PDMTypeVal = "" Then
-                            customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                            customPropMaterial.Get2(PDMType, valOut, PDMTypeVal)
+                            customPropMgr = swModel.Extension.CustomPropertyManager("")
+                            customPropMgr.Get2(PDMType, valOut, PDMTypeVal)
                         End If
-                        If novajaVal = "" Then
-                            customPropMaterial = swModel.Extension.CustomPropertyManager("")
-                            customPropMaterial.Get2(novaja, valOut, novajaVal)
+                        If PDMMaterialVal = "" Then
+                            customPropMgr = swModel.Extension.CustomPropertyManager("")
+                            customPropMgr.Get2(PDMMaterial, valOut, PDMMaterialVal)
                         End If
 
                         Tree(i, Info_Cfgs) = Join(cfgNames, "|")
                         Tree(i, 7) = PDMNameVal 'Component PDM Name
                         Tree(i, 8) = PDMNumVal 'Component PDM Number
                         Tree(i, 9) = PDMTypeVal 'Component PDM Type
-                        Tree(i, VERTRES) = novajaVal 'Component PDM Material
+                        Tree(i, 10) = PDMMaterialVal 'Component PDM Material
 
                         swApp.CloseDoc(Tree(i, Info_Path))
                         swModel = swApp.ActiveDoc
@@ -242,36 +241,36 @@ Partial Public Class AutoWorks
                     Tree(i, Info_Path) = GetRightStr2(Tree(i, Just_Path), "\", 0).ToUpper
                     Tree(i, Info_Cfg) = Component.ReferencedConfiguration
 
-                    customPropMaterial = cModeldoc2.Extension.CustomPropertyManager(Tree(i, Info_Cfg))
-                    customPropMaterial.Get2(PDMName, valOut, PDMNameVal)
-                    customPropMaterial.Get2(PDMNum, valOut, PDMNumVal)
-                    customPropMaterial.Get2(PDMType, valOut, PDMTypeVal)
-                    customPropMaterial.Get2(novaja, valOut, novajaVal)
+                    customPropMgr = cModeldoc2.Extension.CustomPropertyManager(Tree(i, Info_Cfg))
+                    customPropMgr.Get2(PDMName, valOut, PDMNameVal)
+                    customPropMgr.Get2(PDMNum, valOut, PDMNumVal)
+                    customPropMgr.Get2(PDMType, valOut, PDMTypeVal)
+                    customPropMgr.Get2(PDMMaterial, valOut, PDMMaterialVal)
 
                     If PDMNameVal = "" Then
-                        customPropMaterial = cModeldoc2.Extension.CustomPropertyManager("")
-                        customPropMaterial.Get2(PDMName, valOut, PDMNameVal)
+                        customPropMgr = cModeldoc2.Extension.CustomPropertyManager("")
+                        customPropMgr.Get2(PDMName, valOut, PDMNameVal)
                     End If
 
                     If PDMNumVal = "" Then
-                        customPropMaterial = cModeldoc2.Extension.CustomPropertyManager("")
-                        customPropMaterial.Get2(PDMNum, valOut, PDMNumVal)
+                        customPropMgr = cModeldoc2.Extension.CustomPropertyManager("")
+                        customPropMgr.Get2(PDMNum, valOut, PDMNumVal)
                     End If
 
                     If PDMTypeVal = "" Then
-                        customPropMaterial = cModeldoc2.Extension.CustomPropertyManager("")
-                        customPropMaterial.Get2(PDMType, valOut, PDMTypeVal)
+                        customPropMgr = cModeldoc2.Extension.CustomPropertyManager("")
+                        customPropMgr.Get2(PDMType, valOut, PDMTypeVal)
                     End If
-                    If novajaVal = "" Then
-                        customPropMaterial = cModeldoc2.Extension.CustomPropertyManager("")
-                        customPropMaterial.Get2(novaja, valOut, novajaVal)
+                    If PDMMaterialVal = "" Then
+                        customPropMgr = cModeldoc2.Extension.CustomPropertyManager("")
+                        customPropMgr.Get2(PDMMaterial, valOut, PDMMaterialVal)
                     End If
 
                     Tree(i, Info_Cfgs) = Join(cfgNames, "|")
                     Tree(i, 7) = PDMNameVal 'Component PDM Name
                     Tree(i, 8) = PDMNumVal 'Component PDM Number
                     Tree(i, 9) = PDMTypeVal 'Component PDM Type
-                    Tree(i, VERTRES) = novajaVal 'Component PDM Material
+                    Tree(i, 10) = PDMMaterialVal 'Component PDM Material
 
                 End If
                 BarGetTree.Value = i + 1
@@ -308,8 +307,8 @@ Partial Public Class AutoWorks
                     ' Names were built as "assembly\component", so more than one backslash means a
                     ' nested component. For example, "ASM\SUB-1\PART-1" splits into three parts,
                     ' giving UBound 2, and is dropped.
-                    If UBound(Split(Tree(i, 0), "\")) > 1 Then
-                        Tree(i, 0) = "#"
+                    If UBound(Split(Tree(i, Info_Comp), "\")) > 1 Then
+                        Tree(i, Info_Comp) = "#"
                         SuppCount += 1
                     End If
                 Next
@@ -321,8 +320,8 @@ Partial Public Class AutoWorks
                         ' A row is dropped when it matches an earlier row in columns 1 and 3 and
                         ' in its notes once the pattern marker is removed. The first occurrence
                         ' after sorting is kept.
-                        If Tree(i, 0) <> "#" And Tree(i, 1) = Tree(j, 1) And Tree(i, 3) = Tree(j, 3) And Replace(Tree(i, 5), "阵", "") = Replace(Tree(j, 5), "阵", "") Then
-                            Tree(i, 0) = "#"
+                        If Tree(i, Info_Comp) <> "#" And Tree(i, Info_Path) = Tree(j, Info_Path) And Tree(i, Info_Cfg) = Tree(j, Info_Cfg) And Replace(Tree(i, Info_Note), "阵", "") = Replace(Tree(j, Info_Note), "阵", "") Then
+                            Tree(i, Info_Comp) = "#"
                             SuppCount += 1
                             Exit For
                         End If
@@ -334,8 +333,8 @@ Partial Public Class AutoWorks
                         ' The inner loop ends on its first pass. So each row from 1 on whose
                         ' column 5 is exactly the pattern marker is dropped once, whatever the
                         ' earlier rows hold.
-                        If Tree(i, 0) <> "#" And Tree(i, 5) = "阵" Then
-                            Tree(i, 0) = "#"
+                        If Tree(i, Info_Comp) <> "#" And Tree(i, Info_Note) = "阵" Then
+                            Tree(i, Info_Comp) = "#"
                             SuppCount += 1
                             Exit For
                         End If
@@ -348,7 +347,7 @@ Partial Public Class AutoWorks
             ReDim NewTree(UBound(Tree, 1) - SuppCount, UBound(Tree, 2))
             SuppCount = 0
             For i = 0 To UBound(Tree, 1)
-                If Tree(i, 0) <> "#" Then
+                If Tree(i, Info_Comp) <> "#" Then
                     For j = 0 To UBound(Tree, 2)
                         NewTree(SuppCount, j) = Tree(i, j)
                     Next
@@ -359,14 +358,14 @@ Partial Public Class AutoWorks
             For i = 0 To UBound(NewTree, 1)
                 ' The configuration is appended only after filtering, so the name comparisons
                 ' above use the bare component name.
-                NewTree(i, 0) = NewTree(i, 0) & "<" & NewTree(i, 3) & ">"
+                NewTree(i, Info_Comp) = NewTree(i, Info_Comp) & "<" & NewTree(i, Info_Cfg) & ">"
             Next
 
             For i = 1 To UBound(NewTree, 1)
                 For j = 0 To i - 1
                     ' Any later row with the same columns 1 and 3 as an earlier one gets -1 in
                     ' column 11. The first such row keeps its column empty.
-                    If NewTree(i, 1) = NewTree(j, 1) And NewTree(i, 3) = NewTree(j, 3) Then
+                    If NewTree(i, Info_Path) = NewTree(j, Info_Path) And NewTree(i, Info_Cfg) = NewTree(j, Info_Cfg) Then
                         NewTree(i, 11) = -1
                         Exit For
                     End If

@@ -665,7 +665,7 @@ Partial Class AutoWorks
         Me.Label_ex.AutoSize = True
         Me.Label_ex.Font = New System.Drawing.Font("宋体", 10.5!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.Label_ex.ForeColor = System.Drawing.SystemColors.ControlDarkDark
-        Me.Label_ex.Location = New System.Drawing.Point(VERTRES, 20)
+        Me.Label_ex.Location = New System.Drawing.Point(10, 20)
         Me.Label_ex.Name = "Label_ex"
         Me.Label_ex.Size = New System.Drawing.Size(343, 238)
         Me.Label_ex.TabIndex = 205
@@ -677,7 +677,7 @@ Partial Class AutoWorks
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ProgressBarTree.Location = New System.Drawing.Point(16, 162)
         Me.ProgressBarTree.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.ProgressBarTree.Maximum = VERTRES
+        Me.ProgressBarTree.Maximum = 10
         Me.ProgressBarTree.Name = "ProgressBarTree"
         Me.ProgressBarTree.Size = New System.Drawing.Size(327, 22)
         Me.ProgressBarTree.Step = 1
@@ -795,7 +795,7 @@ Partial Class AutoWorks
             Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.ListViewKeyword.CheckBoxes = True
         Me.ListViewKeyword.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
-        Me.ListViewKeyword.Location = New System.Drawing.Point(VERTRES, 44)
+        Me.ListViewKeyword.Location = New System.Drawing.Point(10, 44)
         Me.ListViewKeyword.Name = "ListViewKeyword"
         Me.ListViewKeyword.Size = New System.Drawing.Size(370, 141)
         Me.ListViewKeyword.TabIndex = 211
@@ -884,7 +884,7 @@ Partial Class AutoWorks
         Me.DataGridViewPara.BackgroundColor = System.Drawing.Color.White
         Me.DataGridViewPara.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
         Me.DataGridViewPara.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.HDT001001, Me.HDT001002, Me.HDT001003})
-        Me.DataGridViewPara.Location = New System.Drawing.Point(VERTRES, 42)
+        Me.DataGridViewPara.Location = New System.Drawing.Point(10, 42)
         Me.DataGridViewPara.Name = "DataGridViewPara"
         Me.DataGridViewPara.RowHeadersVisible = False
         Me.DataGridViewPara.RowTemplate.Height = 27
@@ -1080,7 +1080,7 @@ Partial Class AutoWorks
             Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ProgressBarStatus.Location = New System.Drawing.Point(19, 162)
         Me.ProgressBarStatus.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.ProgressBarStatus.Maximum = VERTRES
+        Me.ProgressBarStatus.Maximum = 10
         Me.ProgressBarStatus.Name = "ProgressBarStatus"
         Me.ProgressBarStatus.Size = New System.Drawing.Size(1005, 22)
         Me.ProgressBarStatus.Step = 1

@@ -130,7 +130,7 @@ Partial Public Class AutoWorks
         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ProgressBarProp.Location = New System.Drawing.Point(19, 162)
         Me.ProgressBarProp.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.ProgressBarProp.Maximum = VERTRES
+        Me.ProgressBarProp.Maximum = 10
         Me.ProgressBarProp.Name = "ProgressBarProp"
         Me.ProgressBarProp.Size = New System.Drawing.Size(990, 22)
         Me.ProgressBarProp.Step = 1
@@ -225,7 +225,7 @@ Partial Public Class AutoWorks
         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.ProgressBarDim.Location = New System.Drawing.Point(19, 162)
         Me.ProgressBarDim.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.ProgressBarDim.Maximum = VERTRES
+        Me.ProgressBarDim.Maximum = 10
         Me.ProgressBarDim.Name = "ProgressBarDim"
         Me.ProgressBarDim.Size = New System.Drawing.Size(990, 22)
         Me.ProgressBarDim.Step = 1
@@ -975,7 +975,7 @@ Partial Public Class AutoWorks
         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.BarGetTree.Location = New System.Drawing.Point(16, 162)
         Me.BarGetTree.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.BarGetTree.Maximum = VERTRES
+        Me.BarGetTree.Maximum = 10
         Me.BarGetTree.Name = "BarGetTree"
         Me.BarGetTree.Size = New System.Drawing.Size(330, 22)
         Me.BarGetTree.Step = 1
@@ -1131,7 +1131,7 @@ Partial Public Class AutoWorks
         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DimsProgressBar2.Location = New System.Drawing.Point(20, 162)
         Me.DimsProgressBar2.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DimsProgressBar2.Maximum = VERTRES
+        Me.DimsProgressBar2.Maximum = 10
         Me.DimsProgressBar2.Name = "DimsProgressBar2"
         Me.DimsProgressBar2.Size = New System.Drawing.Size(1007, 22)
         Me.DimsProgressBar2.Step = 1
@@ -1252,7 +1252,7 @@ Partial Public Class AutoWorks
         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DimsProgressBar3.Location = New System.Drawing.Point(20, 162)
         Me.DimsProgressBar3.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DimsProgressBar3.Maximum = VERTRES
+        Me.DimsProgressBar3.Maximum = 10
         Me.DimsProgressBar3.Name = "DimsProgressBar3"
         Me.DimsProgressBar3.Size = New System.Drawing.Size(1007, 22)
         Me.DimsProgressBar3.Step = 1
@@ -1346,7 +1346,7 @@ Partial Public Class AutoWorks
         Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.DimsProgressBar4.Location = New System.Drawing.Point(20, 162)
         Me.DimsProgressBar4.Margin = New System.Windows.Forms.Padding(3, 2, 3, 2)
-        Me.DimsProgressBar4.Maximum = VERTRES
+        Me.DimsProgressBar4.Maximum = 10
         Me.DimsProgressBar4.Name = "DimsProgressBar4"
         Me.DimsProgressBar4.Size = New System.Drawing.Size(1007, 22)
         Me.DimsProgressBar4.Step = 1

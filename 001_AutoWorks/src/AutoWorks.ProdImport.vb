@@ -395,11 +395,11 @@ Partial Public Class AutoWorks
             Dim hdc As IntPtr = GetDC(IntPtr.Zero)
             Dim desktop As New Integer
             desktop = GetDeviceCaps(hdc, DESKTOPHORZRES)
-            ' Index 8 is HORZRES, the logical width. In a process that is not DPI-aware, the ratio
+            ' HORZRES is the logical width. In a process that is not DPI-aware, the ratio
             ' of physical to logical width is the scaling factor. For example, 1920 / 1280 = 1.5
             ' at 150%.
-            Dim workingArea As Integer = GetDeviceCaps(hdc, 8)
-            Dim scale As Single = CSng(GetDeviceCaps(hdc, DESKTOPHORZRES)) / CSng(GetDeviceCaps(hdc, 8))
+            Dim workingArea As Integer = GetDeviceCaps(hdc, HORZRES)
+            Dim scale As Single = CSng(GetDeviceCaps(hdc, DESKTOPHORZRES)) / CSng(GetDeviceCaps(hdc, HORZRES))
             ReleaseDC(IntPtr.Zero, hdc)
             Return scale
         End Get
@@ -421,7 +421,7 @@ Partial Public Class AutoWorks
         Get
             Dim hdc As IntPtr = GetDC(IntPtr.Zero)
             Dim area As New Size()
-            area.Width = GetDeviceCaps(hdc, 8)         ' 宽度 = 841 = 1024 / 1.25
+            area.Width = GetDeviceCaps(hdc, HORZRES)         ' 宽度 = 841 = 1024 / 1.25
             area.Height = GetDeviceCaps(hdc, VERTRES)  ' 高度 = 588 =  768 / 1.25
             ReleaseDC(IntPtr.Zero, hdc)
             Return area
@@ -460,8 +460,8 @@ Partial Public Class AutoWorks
                 End If
             End If
             If Not tree Is Nothing Then
-                ' tree(0, 1) is used as the top-level name for the suggested file.
-                txtBorwse.Text = g_asmPath & GetLeftStr2(tree(0, 1), ".", 0) & "_" & GetDateFormat("YYYYMMDD") & ".xlsx"
+                ' tree(0, Info_Path) is used as the top-level name for the suggested file.
+                txtBorwse.Text = g_asmPath & GetLeftStr2(tree(0, Info_Path), ".", 0) & "_" & GetDateFormat("YYYYMMDD") & ".xlsx"
             End If
         End If
     End Sub

@@ -1,8 +1,8 @@
 Imports System.IO
 Imports Microsoft.Office.Interop
 Imports System.Data.SqlClient
-Imports SldWorks
-Imports SwConst
+Imports SolidWorks.Interop.sldworks
+Imports SolidWorks.Interop.swconst
 Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 Imports System.Data.SQLite

@@ -39,9 +39,9 @@ Partial Public Class AutoWorks
         Dim DataRowCount As Integer '单个零件尺寸的行
 
         Dim flagIn As Boolean = False
-        Dim VTUB As Integer = Val(S_Sheet.Text)                 '工作表序号
-        Dim VERTRES As Integer = Val(S_RowStart.Text)           '起始行
-        Dim HORZRES As Integer = Val(S_DataStart.Text)          ' 列起始数
+        Dim TreeSheetIndex As Integer = Val(S_Sheet.Text)                 '工作表序号
+        Dim RowStart As Integer = Val(S_RowStart.Text)           '起始行
+        Dim DataStart As Integer = Val(S_DataStart.Text)          ' 列起始数
         Dim i As Integer                    ' 行
         Dim DataCol As Integer              ' xls的列
         Dim TotalTree As Integer = 0        ' 零件计数
@@ -71,7 +71,7 @@ Partial Public Class AutoWorks
             strFN = txtBorwse.Text
             ' The default name is the top file name before its ".", plus the date and .xlsx, in
             ' g_asmPath.
-            If strFN = "" Then strFN = g_asmPath & GetLeftStr2(Tree(0, 1), ".", 0) & "_" & GetDateFormat("YYYYMMDD") & ".xlsx"
+            If strFN = "" Then strFN = g_asmPath & GetLeftStr2(Tree(0, Info_Path), ".", 0) & "_" & GetDateFormat("YYYYMMDD") & ".xlsx"
 
             '//检查要写入的目的文件是否存在，如果存在则改名
             FileName = GetRightStr2(strFN, "\", 0)
@@ -112,56 +112,56 @@ Partial Public Class AutoWorks
             ' The template is only read. The result always goes to strFN through SaveAs, so the
             ' template file is never overwritten.
             XLAPPMARCO = XLAPP.Workbooks.Open(filenameMarco, , , , G_ExcelOpenPass, G_ExcelWritePass)
-            XLAPPSheet = XLAPPMARCO.Worksheets(VTUB)
+            XLAPPSheet = XLAPPMARCO.Worksheets(TreeSheetIndex)
             ' This is set before any hyperlink is added, because the sub-addresses below are
             ' written as R..C.. references.
             XLAPP.ReferenceStyle = Microsoft.Office.Interop.Excel.XlReferenceStyle.xlR1C1
             '//写入标题
-            XLAPPSheet.Cells(VERTRES + 2, 1).Value = GetLanguage("标号", "HDT201001")
-            XLAPPSheet.Cells(VERTRES + 2, 2).Value = GetLanguage("层级路径", "HDT201002")
-            XLAPPSheet.Cells(VERTRES + 2, 3).Value = GetLanguage("文件名", "HDT201003")
-            XLAPPSheet.Cells(VERTRES + 2, 4).Value = GetLanguage("替换文件名", "HDT201004")
-            XLAPPSheet.Cells(VERTRES + 2, 5).Value = GetLanguage("配置", "HDT201005")
-            XLAPPSheet.Cells(VERTRES + 2, 6).Value = GetLanguage("压缩", "HDT201006")
-            XLAPPSheet.Cells(VERTRES + 2, 7).Value = GetLanguage("状态", "HDT201007")
-            XLAPPSheet.Cells(VERTRES + 2, 8).Value = GetLanguage("名称", "HDT301004")
-            XLAPPSheet.Cells(VERTRES + 2, 9).Value = GetLanguage("代号", "HDT301005")
-            XLAPPSheet.Cells(VERTRES + 2, 10).Value = GetLanguage("类型", "HDT301006")
-            XLAPPSheet.Cells(VERTRES + 2, 11).Value = GetLanguage("材质", "HDT301007")
-            XLAPPSheet.Cells(VERTRES + 2, 12).Value = GetLanguage("列号", "STR001018")
-            XLAPPSheet.Cells(VERTRES + 2, 13).Value = GetLanguage("缩略图", "STR001019")
+            XLAPPSheet.Cells(RowStart + 2, 1).Value = GetLanguage("标号", "HDT201001")
+            XLAPPSheet.Cells(RowStart + 2, 2).Value = GetLanguage("层级路径", "HDT201002")
+            XLAPPSheet.Cells(RowStart + 2, 3).Value = GetLanguage("文件名", "HDT201003")
+            XLAPPSheet.Cells(RowStart + 2, 4).Value = GetLanguage("替换文件名", "HDT201004")
+            XLAPPSheet.Cells(RowStart + 2, 5).Value = GetLanguage("配置", "HDT201005")
+            XLAPPSheet.Cells(RowStart + 2, 6).Value = GetLanguage("压缩", "HDT201006")
+            XLAPPSheet.Cells(RowStart + 2, 7).Value = GetLanguage("状态", "HDT201007")
+            XLAPPSheet.Cells(RowStart + 2, 8).Value = GetLanguage("名称", "HDT301004")
+            XLAPPSheet.Cells(RowStart + 2, 9).Value = GetLanguage("代号", "HDT301005")
+            XLAPPSheet.Cells(RowStart + 2, 10).Value = GetLanguage("类型", "HDT301006")
+            XLAPPSheet.Cells(RowStart + 2, 11).Value = GetLanguage("材质", "HDT301007")
+            XLAPPSheet.Cells(RowStart + 2, 12).Value = GetLanguage("列号", "STR001018")
+            XLAPPSheet.Cells(RowStart + 2, 13).Value = GetLanguage("缩略图", "STR001019")
 
             exc = 0
             Count_Col = -1
             For i = 0 To UBound(Tree, 1)
-                XLAPPSheet.Cells(VERTRES + 3 + i, 1).Value = i                                          ' //序号
-                XLAPPSheet.Cells(VERTRES + 3 + i, 2).Value = GetLeftStr(Tree(i, 0), "<", 1)    ' //层级路径
-                XLAPPSheet.Cells(VERTRES + 3 + i, 3).Value = Tree(i, 1)                         ' //文件名
-                XLAPPSheet.Cells(VERTRES + 3 + i, 4).Value = Tree(i, 2)                         ' //替换文件名
-                XLAPPSheet.Cells(VERTRES + 3 + i, 5).Value = Tree(i, 3)                         ' //配置
+                XLAPPSheet.Cells(RowStart + 3 + i, 1).Value = i                                          ' //序号
+                XLAPPSheet.Cells(RowStart + 3 + i, 2).Value = GetLeftStr(Tree(i, Info_Comp), "<", 1)    ' //层级路径
+                XLAPPSheet.Cells(RowStart + 3 + i, 3).Value = Tree(i, Info_Path)                         ' //文件名
+                XLAPPSheet.Cells(RowStart + 3 + i, 4).Value = Tree(i, Inst_Info)                         ' //替换文件名
+                XLAPPSheet.Cells(RowStart + 3 + i, 5).Value = Tree(i, Info_Cfg)                         ' //配置
                 '//自动勾选压缩
-                XLAPPSheet.Cells(VERTRES + 3 + i, 6).Value = "N"                                ' //压缩
-                XLAPPSheet.Cells(VERTRES + 3 + i, 7).Value = ""                                 ' //状态
-                XLAPPSheet.Cells(VERTRES + 3 + i, 8).Value = Tree(i, 7)                         ' //名称
-                XLAPPSheet.Cells(VERTRES + 3 + i, 9).Value = Tree(i, 8)                         ' //代号
-                XLAPPSheet.Cells(VERTRES + 3 + i, 10).Value = Tree(i, 9)                        ' //类型
-                XLAPPSheet.Cells(VERTRES + 3 + i, 11).Value = Tree(i, 10)                       ' //材质
+                XLAPPSheet.Cells(RowStart + 3 + i, 6).Value = "N"                                ' //压缩
+                XLAPPSheet.Cells(RowStart + 3 + i, 7).Value = ""                                 ' //状态
+                XLAPPSheet.Cells(RowStart + 3 + i, 8).Value = Tree(i, 7)                         ' //名称
+                XLAPPSheet.Cells(RowStart + 3 + i, 9).Value = Tree(i, 8)                         ' //代号
+                XLAPPSheet.Cells(RowStart + 3 + i, 10).Value = Tree(i, 9)                        ' //类型
+                XLAPPSheet.Cells(RowStart + 3 + i, 11).Value = Tree(i, 10)                       ' //材质
                 ' A status containing that character overrides the N default with Y.
-                If InStr(Tree(i, 5), "压") <> 0 Then XLAPPSheet.Cells(VERTRES + 3 + i, 6).Value = "Y"
+                If InStr(Tree(i, Info_Note), "压") <> 0 Then XLAPPSheet.Cells(RowStart + 3 + i, 6).Value = "Y"
                 '//判断是否只有一个
                 If Tree(i, 11) <> "-1" Then
                     ' This count must advance exactly as at the second loop, which also skips "-1"
                     ' rows, so the Nth link points at the Nth block's column.
                     Count_Col = Count_Col + 1
-                    DataCol = HORZRES + 5 * Count_Col                                       '//每行的第一个零件为HORZRES列
+                    DataCol = DataStart + 5 * Count_Col                                       '//每行的第一个零件为HORZRES列
                     '//加超链接
                     ShortName = "R" & (Val(S_RowStart.Text) + 2) & "C" & (DataCol + 1).ToString
-                    XLAPP.ActiveSheet.Hyperlinks.Add(Anchor:=XLAPPSheet.Cells(VERTRES + 3 + i, 12), Address:="", SubAddress:=ShortName, TextToDisplay:=DataCol.ToString)
+                    XLAPP.ActiveSheet.Hyperlinks.Add(Anchor:=XLAPPSheet.Cells(RowStart + 3 + i, 12), Address:="", SubAddress:=ShortName, TextToDisplay:=DataCol.ToString)
                     If S_MergeSameCfg.Checked = False Then
                         '//合并同零件的
                         For exc1 = i + 1 To UBound(Tree, 1)
-                            If Tree(exc1, 11) = "-1" And Tree(exc1, 1) = Tree(i, 1) Then
-                                XLAPP.ActiveSheet.Hyperlinks.Add(Anchor:=XLAPPSheet.Cells(VERTRES + 3 + exc1, 12), Address:="", SubAddress:=ShortName, TextToDisplay:=DataCol.ToString)
+                            If Tree(exc1, 11) = "-1" And Tree(exc1, Info_Path) = Tree(i, Info_Path) Then
+                                XLAPP.ActiveSheet.Hyperlinks.Add(Anchor:=XLAPPSheet.Cells(RowStart + 3 + exc1, 12), Address:="", SubAddress:=ShortName, TextToDisplay:=DataCol.ToString)
                             End If
                         Next
                     End If
@@ -171,42 +171,42 @@ Partial Public Class AutoWorks
             Next
             '//在此插入缩略图
             No = CInt(Val(S_RowStart.Text) + 3)
-            Dim PicSize(1) As Integer
-            Dim PicHeight(1) As Single
+            Dim PicCell(1) As Integer
+            Dim PicSize(1) As Single
             ' One preview file next to the output is reused for every row, and a picture is added
             ' only when GetPreviewPng returns True.
             FileName = GetLeftStr2(strFN, "\", 0) & "\SKs_PreviewPic.png"
 
-            PicSize(0) = No
-            PicSize(1) = 13
+            PicCell(0) = No
+            PicCell(1) = 13
             ' Each thumbnail is as wide as column 13 of the first data row and half as tall.
-            PicHeight(0) = XLAPPSheet.Cells(PicSize(0), PicSize(1)).Width
-            PicHeight(1) = PicHeight(0) * 0.5
+            PicSize(0) = XLAPPSheet.Cells(PicCell(0), PicCell(1)).Width
+            PicSize(1) = PicSize(0) * 0.5
             For exc1 = 0 To UBound(Tree, 1)
                 '//循环每一行零件写入缩略图
-                PicSize(0) = No + exc1
-                If GetPreviewPng(Tree(exc1, 6), FileName) = True Then AddPicToExcel(XLAPP, XLAPPSheet, FileName, PicHeight, PicSize, True)
+                PicCell(0) = No + exc1
+                If GetPreviewPng(Tree(exc1, Just_Path), FileName) = True Then AddPicToExcel(XLAPP, XLAPPSheet, FileName, PicSize, PicCell, True)
             Next
             '//插入顶级零件缩略图
             XLAPPSheetPara = XLAPPMARCO.Worksheets(Val(S_SheetPara.Text))
-            PicSize(0) = 2
-            PicSize(1) = 10
-            PicHeight(0) = XLAPPSheetPara.Cells(PicSize(0), PicSize(1)).Width
+            PicCell(0) = 2
+            PicCell(1) = 10
+            PicSize(0) = XLAPPSheetPara.Cells(PicCell(0), PicCell(1)).Width
             ' The top thumbnail goes at R2C10 of the parameter sheet. Widths under 200 are raised
             ' to 300, and the height is half the width, here 150.
-            If PicHeight(0) < 200 Then PicHeight(0) = 300
-            PicHeight(1) = PicHeight(0) * 0.5
-            If GetPreviewPng(Tree(0, 6), FileName) = True Then AddPicToExcel(XLAPP, XLAPPSheetPara, FileName, PicHeight, PicSize, False)
+            If PicSize(0) < 200 Then PicSize(0) = 300
+            PicSize(1) = PicSize(0) * 0.5
+            If GetPreviewPng(Tree(0, Just_Path), FileName) = True Then AddPicToExcel(XLAPP, XLAPPSheetPara, FileName, PicSize, PicCell, False)
             '//插入顶级零件名称
-            XLAPPSheetPara.Cells(1, 4).Value = "[" & GetLeftStr(Tree(0, 1), ".", 0) & "]"
+            XLAPPSheetPara.Cells(1, 4).Value = "[" & GetLeftStr(Tree(0, Info_Path), ".", 0) & "]"
             '//制表边框
-            XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 1, 1), XLAPPSheet.Cells(VERTRES + exc + 3, 12)).Borders.LineStyle = 1
+            XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 1, 1), XLAPPSheet.Cells(RowStart + exc + 3, 12)).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
             '//制表色
-            ColCount = HORZRES + 5 * UBound(Tree, 1) + 3
+            ColCount = DataStart + 5 * UBound(Tree, 1) + 3
             ' Both colours are read from the template before any block is coloured. Row 1 copies
-            ' A1, and every block header copies the cell at VERTRES+1, HORZRES.
+            ' A1, and every block header copies the cell at RowStart+1, DataStart.
             ColorValue = XLAPPSheet.Range(XLAPPSheet.Cells(1, 1), XLAPPSheet.Cells(1, 1)).Interior.Color
-            ColorPath = XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 1, HORZRES), XLAPPSheet.Cells(VERTRES + 1, HORZRES)).Interior.Color
+            ColorPath = XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 1, DataStart), XLAPPSheet.Cells(RowStart + 1, DataStart)).Interior.Color
 
             XLAPPSheet.Range(XLAPPSheet.Cells(1, 1), XLAPPSheet.Cells(1, ColCount)).Interior.Color = ColorValue
             '//写列号
@@ -229,27 +229,27 @@ Partial Public Class AutoWorks
                 '//逐个读取零件的尺寸
                 If Tree(cnt, 11) <> "-1" Then
                     Count_Col = Count_Col + 1                                       '//列计数
-                    DataCol = HORZRES + 5 * Count_Col                                       '//每行的第一个零件为HORZRES列
+                    DataCol = DataStart + 5 * Count_Col                                       '//每行的第一个零件为HORZRES列
                     DimsProgressBar4.Value = cnt + 1
-                    XLAPPSheet.Cells(VERTRES + 1, DataCol).Value = GetLanguage("名称", "HDT301004")        '//文件名
-                    XLAPPSheet.Cells(VERTRES + 1, DataCol + 2).Value = GetLanguage("配置", "HDT201005")    '//配置
-                    XLAPPSheet.Cells(VERTRES + 2, DataCol).Value = GetLanguage("文件名", "HDT201003")      '//尺寸参数
-                    XLAPPSheet.Cells(VERTRES + 3, DataCol).Value = GetLanguage("层级路径", "HDT201002")     '//尺寸参数
-                    XLAPPSheet.Cells(VERTRES + 1, DataCol + 1).Value = Tree(cnt, 7)                         '//文件名
-                    XLAPPSheet.Cells(VERTRES + 1, DataCol + 3).Value = Tree(cnt, 3)                         '//配置
-                    XLAPPSheet.Cells(VERTRES + 2, DataCol + 1).Value = Tree(cnt, 1)                         '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 1, DataCol).Value = GetLanguage("名称", "HDT301004")        '//文件名
+                    XLAPPSheet.Cells(RowStart + 1, DataCol + 2).Value = GetLanguage("配置", "HDT201005")    '//配置
+                    XLAPPSheet.Cells(RowStart + 2, DataCol).Value = GetLanguage("文件名", "HDT201003")      '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 3, DataCol).Value = GetLanguage("层级路径", "HDT201002")     '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 1, DataCol + 1).Value = Tree(cnt, 7)                         '//文件名
+                    XLAPPSheet.Cells(RowStart + 1, DataCol + 3).Value = Tree(cnt, Info_Cfg)                         '//配置
+                    XLAPPSheet.Cells(RowStart + 2, DataCol + 1).Value = Tree(cnt, Info_Path)                         '//尺寸参数
                     ' The template path is no longer needed, so its variable holds the hierarchy
                     ' path here.
-                    filenameMarco = GetLeftStr(Tree(cnt, 0), "<", 1)
-                    XLAPPSheet.Cells(VERTRES + 3, DataCol + 1).Value = filenameMarco                         '//尺寸参数
-                    XLAPPSheet.Cells(VERTRES + 4, DataCol).Value = GetLanguage("参数说明", "HDT401002")      '//尺寸参数
-                    XLAPPSheet.Cells(VERTRES + 4, DataCol + 1).Value = GetLanguage("参数全名", "HDT401003")      '//尺寸参数
-                    XLAPPSheet.Cells(VERTRES + 4, DataCol + 2).Value = GetLanguage("原参数值", "HDT401004")     '//尺寸参数
-                    XLAPPSheet.Cells(VERTRES + 4, DataCol + 3).Value = GetLanguage("新参数值", "HDT401005")     '//尺寸参数
-                    XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 1, DataCol), XLAPPSheet.Cells(VERTRES + 4, DataCol + 3)).Interior.Color = ColorPath          '//滤色单元格
-                    XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 1, DataCol), XLAPPSheet.Cells(VERTRES + 4, DataCol + 3)).Font.Bold = True
-                    XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 2, DataCol + 1), XLAPPSheet.Cells(VERTRES + 2, DataCol + 3)).Merge()           '//合并单元格
-                    XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 3, DataCol + 1), XLAPPSheet.Cells(VERTRES + 3, DataCol + 3)).Merge()           '//合并单元格
+                    filenameMarco = GetLeftStr(Tree(cnt, Info_Comp), "<", 1)
+                    XLAPPSheet.Cells(RowStart + 3, DataCol + 1).Value = filenameMarco                         '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 4, DataCol).Value = GetLanguage("参数说明", "HDT401002")      '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 4, DataCol + 1).Value = GetLanguage("参数全名", "HDT401003")      '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 4, DataCol + 2).Value = GetLanguage("原参数值", "HDT401004")     '//尺寸参数
+                    XLAPPSheet.Cells(RowStart + 4, DataCol + 3).Value = GetLanguage("新参数值", "HDT401005")     '//尺寸参数
+                    XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 1, DataCol), XLAPPSheet.Cells(RowStart + 4, DataCol + 3)).Interior.Color = ColorPath          '//滤色单元格
+                    XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 1, DataCol), XLAPPSheet.Cells(RowStart + 4, DataCol + 3)).Font.Bold = True
+                    XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 2, DataCol + 1), XLAPPSheet.Cells(RowStart + 2, DataCol + 3)).Merge()           '//合并单元格
+                    XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 3, DataCol + 1), XLAPPSheet.Cells(RowStart + 3, DataCol + 3)).Merge()           '//合并单元格
                     ' DataRowLast goes back to 0 here, so every part scans TreeList from its first
                     ' row.
                     DataRowLast = 0                                                 ' //文件写入的行计数
@@ -281,14 +281,14 @@ Partial Public Class AutoWorks
                                     ' below before the border is drawn.
                                     If DimCount > 0 Then
                                         If DataRowCount < DimCount Then
-                                            XLAPPSheet.Cells(VERTRES + 5 + DataRowCount, DataCol).Value = TreeList(1, DimRow)         '//写入尺寸名称
-                                            XLAPPSheet.Cells(VERTRES + 5 + DataRowCount, DataCol + 1).Value = TreeList(2, DimRow)     '//写入type
-                                            XLAPPSheet.Cells(VERTRES + 5 + DataRowCount, DataCol + 2).Value = TreeList(3, DimRow)     '//写入值
+                                            XLAPPSheet.Cells(RowStart + 5 + DataRowCount, DataCol).Value = TreeList(1, DimRow)         '//写入尺寸名称
+                                            XLAPPSheet.Cells(RowStart + 5 + DataRowCount, DataCol + 1).Value = TreeList(2, DimRow)     '//写入type
+                                            XLAPPSheet.Cells(RowStart + 5 + DataRowCount, DataCol + 2).Value = TreeList(3, DimRow)     '//写入值
                                         End If
                                     Else
-                                        XLAPPSheet.Cells(VERTRES + 5 + DataRowCount, DataCol).Value = TreeList(1, DimRow)         '//写入尺寸名称
-                                        XLAPPSheet.Cells(VERTRES + 5 + DataRowCount, DataCol + 1).Value = TreeList(2, DimRow)     '//写入type
-                                        XLAPPSheet.Cells(VERTRES + 5 + DataRowCount, DataCol + 2).Value = TreeList(3, DimRow)     '//写入值
+                                        XLAPPSheet.Cells(RowStart + 5 + DataRowCount, DataCol).Value = TreeList(1, DimRow)         '//写入尺寸名称
+                                        XLAPPSheet.Cells(RowStart + 5 + DataRowCount, DataCol + 1).Value = TreeList(2, DimRow)     '//写入type
+                                        XLAPPSheet.Cells(RowStart + 5 + DataRowCount, DataCol + 2).Value = TreeList(3, DimRow)     '//写入值
                                     End If
                                     DataRowLast = DataRowLast + 1                               ' //已写入的尺寸计数
                                     flagIn = True                                               ' //已开始写入尺寸
@@ -305,7 +305,7 @@ Partial Public Class AutoWorks
                         If DataRowCount > DimCount Then DataRowCount = DimCount
                     End If
                     '//绘制边框
-                    XLAPPSheet.Range(XLAPPSheet.Cells(VERTRES + 1, DataCol), XLAPPSheet.Cells(VERTRES + DataRowCount + 4, DataCol + 3)).Borders.LineStyle = 1
+                    XLAPPSheet.Range(XLAPPSheet.Cells(RowStart + 1, DataCol), XLAPPSheet.Cells(RowStart + DataRowCount + 4, DataCol + 3)).Borders.LineStyle = Microsoft.Office.Interop.Excel.XlLineStyle.xlContinuous
                 End If
             Next
             '//另存为
