@@ -108,17 +108,17 @@ Partial Public Class AutoWorks
 
                 Case g_ComboBoxAsmList(4)
                     '//第一个子装设置有效，就认为已经执行过装配操作。
-                    Dim numGiven As Boolean = False
+                    Dim anyMated As Boolean = False
                     If DataGridViewAsm.Rows.Count > 0 Then
                         For i = 0 To DataGridViewAsm.Rows.Count - 1
                             ' One flagged row is enough to warn that mates may already exist.
                             If DataGridViewAsm.Rows(i).Cells(0).Value = True Then
-                                numGiven = True
+                                anyMated = True
                                 Exit For
                             End If
                         Next
                     End If
-                    If numGiven Then
+                    If anyMated Then
                         '//发现已有子装执行过装配，再次装配可能导致配合问题，请检查装配信息，并重置状态。
                         msgStr = "发现已有子装执行过装配，再次装配可能导致配合问题，请检查装配信息，并重置状态。" + vbCrLf +
                             "点击【是】：中止操作，进行检查；" + vbCrLf +
@@ -152,7 +152,7 @@ Partial Public Class AutoWorks
         btnAsmPath.Enabled = True
         Select Case ComboBoxAsm.Text
             Case g_ComboBoxAsmList(0)
-                '指定自动装配Excel文件
+                '指定总成文件
             Case g_ComboBoxAsmList(1)
                 '添加子装到装配文件中
             Case g_ComboBoxAsmList(2)
@@ -304,8 +304,8 @@ Partial Public Class AutoWorks
             Dim Title As String
             Dim MateName As String
             Dim subName As String
-            Dim subConfig As String
-            Dim subPath As String
+            Dim subComp As String
+            Dim subCfg As String
             Dim subFullName As String
             Dim selLeft As String
             Dim selRight As String
@@ -378,7 +378,7 @@ Partial Public Class AutoWorks
                     Err = 3.2
                     subFullName = DataGridViewAsm.Rows(i).Cells(9).Value
                     subName = GetRightStr2(subFullName, "\", 0)
-                    subConfig = DataGridViewAsm.Rows(i).Cells(2).Value
+                    subComp = DataGridViewAsm.Rows(i).Cells(2).Value
                     Title = DataGridViewAsm.Rows(i).Cells(4).Value
                     Err = 3.3
                     If GetRightStr2(subFullName, ".", 0).ToUpper = "SLDPRT" Then
@@ -389,38 +389,38 @@ Partial Public Class AutoWorks
                     '//包括配置文件的路径和名称
                     Err = 3.4
                     If S_AsmRefCfg.Checked Then
-                        subPath = DataGridViewAsm.Rows(i).Cells(3).Value
+                        subCfg = DataGridViewAsm.Rows(i).Cells(3).Value
                     Else
-                        subPath = ""
+                        subCfg = ""
                     End If
                     ' The part is opened first because AddComponent5 is given only the file name
                     ' and needs the document in memory. It is closed again right after insertion.
-                    swApp.OpenDoc6(subFullName, DocumentType, swOpenDocOptions_e.swOpenDocOptions_Silent, subPath, longstatus, errors)
+                    swApp.OpenDoc6(subFullName, DocumentType, swOpenDocOptions_e.swOpenDocOptions_Silent, subCfg, longstatus, errors)
                     '//添加子装
                     swComponent = swAssembly.AddComponent5(subName, swAddComponentConfigOptions_e.swAddComponentConfigOptions_CurrentSelectedConfig, "", False, "", 0, 0, 0)
                     swApp.CloseDoc(subFullName)
 
                     '//选择子装组件
-                    boolstatus = swModel.Extension.SelectByID2(subConfig & "@" & g_AutoAsmRootName, "COMPONENT", 0, 0, 0, False, 0,
+                    boolstatus = swModel.Extension.SelectByID2(subComp & "@" & g_AutoAsmRootName, "COMPONENT", 0, 0, 0, False, 0,
                                                                Nothing, swSelectOption_e.swSelectOptionDefault)
                     '//设置配置信息
-                    If subPath <> "" Then
+                    If subCfg <> "" Then
                         Dim SelectedComponent2 As Component2 = swModel.SelectionManager.GetSelectedObjectsComponent4(1, -1)
-                        SelectedComponent2.ReferencedConfiguration = subPath
+                        SelectedComponent2.ReferencedConfiguration = subCfg
                     End If
                     ' The component must float so that the mate can move it.
                     CObj(swModel).UnfixComponent()
                     '//添加配合
                     Err = 3.5
-                    Dim val_addr As Integer = 0
+                    Dim mateAlign As Integer = 0
                     If DataGridViewAsm.Rows(i).Cells(8).Value Then
                         '//反方向选项
-                        val_addr = CInt(swMateAlign_e.swMateALIGN_ANTI_ALIGNED)
+                        mateAlign = swMateAlign_e.swMateALIGN_ANTI_ALIGNED
                     End If
                     Err = 3.6
                     ' For example, row 3 with features "Plane1" and "Top" gives "AW3_Plane1_Top".
                     MateName = "AW" & DataGridViewAsm.Rows(i).Cells(1).Value.ToString() & "_" & DataGridViewAsm.Rows(i).Cells(6).Value & "_" & DataGridViewAsm.Rows(i).Cells(7).Value
-                    selLeft = DataGridViewAsm.Rows(i).Cells(6).Value & "@" & subConfig & "@" & g_AutoAsmRootName
+                    selLeft = DataGridViewAsm.Rows(i).Cells(6).Value & "@" & subComp & "@" & g_AutoAsmRootName
                     ' A target of "#RootAsm#" or "<root>-1" means the feature belongs to the top
                     ' assembly, giving "Top@Frame". Any other target gives "Top@Part-2@Frame".
                     If Title = "#RootAsm#" Or Title = g_AutoAsmRootName & "-1" Then
@@ -442,7 +442,7 @@ Partial Public Class AutoWorks
                     Err = "添加配合时出现错误"
                     ' If the mate fails, swFeat is Nothing and the next line throws. The row then
                     ' keeps its flag False, while earlier rows stay True.
-                    swFeat = swAssembly.AddMate5(mateType, val_addr, False, 0, 0, 0, 0, 0, 0, 0, 0, False, False, 0, errCode)
+                    swFeat = swAssembly.AddMate5(mateType, mateAlign, False, 0, 0, 0, 0, 0, 0, 0, 0, False, False, 0, errCode)
 
                     swFeat.Name = MateName
 

@@ -122,15 +122,12 @@ Partial Public Class AutoWorks
 
     Private Sub AutoSelection()
         Try
-            Dim test_23 As Boolean = False
-            Dim test_3 As Boolean = False
+            Dim keywordMatched As Boolean = False
+            Dim paraMatched As Boolean = False
             Dim strTmp As String
             Dim tmpVal As Integer
-            Dim test_pare As Boolean
+            Dim paraChecked As Boolean
             Dim iSortArr() As Integer
-            Dim g_Prod_port(,) As String
-            Dim g_Prod_type(,) As String
-            Dim g_Prod_modul(,) As String
             ' The score columns are cleared first, because later steps add to them with Val and
             ' the scores must not carry over from an earlier run.
             For i = 0 To UBound(g_Prod1)
@@ -150,7 +147,7 @@ Partial Public Class AutoWorks
                     ' but "A;B" matches neither.
                     If InStr(g_Prod1(j, 3), ";" & ListViewKeyword.Items(i).Text & ";") Then
                         g_Prod1(j, 5) = Val(g_Prod1(j, 5)) + 1
-                        test_23 = True
+                        keywordMatched = True
                     End If
                 Next
             Next
@@ -159,7 +156,7 @@ Partial Public Class AutoWorks
             ' Series matched, so every type whose id before "-" equals a matched series id gets 1
             ' per listed keyword, plus 1 more per keyword it matches itself. With 2 keywords and
             ' one own match the score is 3.
-            If test_23 Then
+            If keywordMatched Then
                 For i = 0 To UBound(g_Prod1)
                     If Val(g_Prod1(i, 5)) > 0 Then
                         strTmp = g_Prod1(i, 0)
@@ -188,16 +185,16 @@ Partial Public Class AutoWorks
                                     g_Prod1(i, 5) = 1
                                 End If
                             Next
-                            test_23 = True
+                            keywordMatched = True
                         End If
                     Next
                 Next
             End If
 
             ' Modules are scored from their parent type in the same way, using keyword column 6
-            ' and score column 8. test_23 is still true from the type step, so a type hit also
+            ' and score column 8. keywordMatched is still true from the type step, so a type hit also
             ' takes this branch.
-            If test_23 Then
+            If keywordMatched Then
                 For i = 0 To UBound(g_Prod2)
                     If Val(g_Prod2(i, 5)) > 0 Then
                         strTmp = g_Prod2(i, 0)
@@ -228,24 +225,24 @@ Partial Public Class AutoWorks
                                     g_Prod1(m, 5) = 1
                                 End If
                             Next
-                            test_23 = True
+                            keywordMatched = True
                         End If
                     Next
                 Next
             End If
 
-            test_pare = False
+            paraChecked = False
             ' Parameters only add to modules that already have a keyword score, and only for rows
             ' whose first cell is checked.
             For k = 0 To DataGridViewPara.Rows.Count - 1
                 For i = 0 To UBound(g_Prod3)
                     If Val(g_Prod3(i, 8)) > 0 Then
                         If DataGridViewPara.Rows(k).Cells(0).Value Then
-                            test_pare = True
+                            paraChecked = True
                             tmpVal = CheckPara(g_Prod3(i, 7), DataGridViewPara.Rows(k).Cells(1).Value, DataGridViewPara.Rows(k).Cells(2).Value)
                             g_Prod3(i, 8) = Val(g_Prod3(i, 8)) + tmpVal
                             If tmpVal > 0 Then
-                                test_3 = True
+                                paraMatched = True
                             End If
                         End If
                     End If
@@ -253,7 +250,7 @@ Partial Public Class AutoWorks
             Next
             ' No checked parameter matched any module. The scores are then the keyword scores
             ' alone, because CheckPara added 0.
-            If test_pare And Not test_3 Then
+            If paraChecked And Not paraMatched Then
                 msgStr = "选型参数设置不正确，未匹配成功。现在忽略选型参数，仅按照关键字进行匹配。"
                 msgStr = GetLanguage(msgStr, "MSG001002")
                 MsgBox(msgStr)
@@ -267,18 +264,15 @@ Partial Public Class AutoWorks
             ReDim iSortArr(1)
             iSortArr(0) = 5
             iSortArr(1) = 1
-            g_Prod_port = Sort2DAdv(g_Prod1, iSortArr, False, False)
-            g_Prod123(1) = g_Prod_port(0, 5)
+            g_Prod123(1) = Sort2DAdv(g_Prod1, iSortArr, False, False)(0, 5)
 
             iSortArr(0) = 5
             iSortArr(1) = 1
-            g_Prod_type = Sort2DAdv(g_Prod2, iSortArr, False, False)
-            g_Prod123(2) = g_Prod_type(0, 5)
+            g_Prod123(2) = Sort2DAdv(g_Prod2, iSortArr, False, False)(0, 5)
 
             iSortArr(0) = 8
             iSortArr(1) = 1
-            g_Prod_modul = Sort2DAdv(g_Prod3, iSortArr, False, False)
-            g_Prod123(3) = g_Prod_modul(0, 8)
+            g_Prod123(3) = Sort2DAdv(g_Prod3, iSortArr, False, False)(0, 8)
 
         Catch ex As Exception
             MsgBox(ex.Message + vbCrLf + "Err: AutoSelection")
@@ -294,7 +288,7 @@ Partial Public Class AutoWorks
         Try
             Dim tmpVal As Integer
             Dim tmpStr As String
-            Dim iSortArr(1) As Integer
+            Dim rangeBounds(1) As Integer
             ' Val gives a Double and storing it in an Integer rounds it, so "12.6" is compared as
             ' 13.
             tmpVal = Val(paraValue)
@@ -304,10 +298,10 @@ Partial Public Class AutoWorks
             tmpStr = Replace(paraStr, "[" & paraName & "=", "【")
             tmpStr = GetStrIn2Sign(tmpStr, "【", "]")
             If InStr(tmpStr, "-") Then
-                iSortArr(0) = GetLeftStr(tmpStr, "-", 0)
-                iSortArr(1) = GetRightStr(tmpStr, "-", 0)
+                rangeBounds(0) = GetLeftStr(tmpStr, "-", 0)
+                rangeBounds(1) = GetRightStr(tmpStr, "-", 0)
                 ' The range is inclusive at both ends: "10-20" accepts 10 and 20.
-                If tmpVal >= iSortArr(0) And tmpVal <= iSortArr(1) Then
+                If tmpVal >= rangeBounds(0) And tmpVal <= rangeBounds(1) Then
                     CheckPara = 2
                 End If
             Else

@@ -10,7 +10,7 @@ Partial Public Class AutoWorks
 
     Private Sub SetBendAllowance(ByVal swCustBend As CustomBendAllowance, ByVal SheetMetalPara4 As String, ByRef SheetMetalPara5 As String)
 
-        ' Codes outside "-1" to "5" match no case, so SheetMetalPara5 keeps the caller's value.
+        ' Any other code, such as "0", matches no case, so SheetMetalPara5 keeps the caller's value.
         Select Case SheetMetalPara4
             Case "-1"
                 SheetMetalPara5 = swCustBend.BendTableFile

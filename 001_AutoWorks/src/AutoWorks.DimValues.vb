@@ -32,9 +32,9 @@ Partial Public Class AutoWorks
 
             Dim swDim As Dimension
             Dim intProdNo As Integer
-            Dim intSupNo As Integer = 0, intSuppressNo As Integer = 0
+            Dim intValueNo As Integer = 0, intSuppressNo As Integer = 0
 
-            Dim myTree(,) As String, myTreeList(,) As String
+            Dim myTree(,) As String
             Dim DataView As System.Windows.Forms.DataGridView
             If silence Then
                 DataView = DataGridViewProd4
@@ -45,11 +45,6 @@ Partial Public Class AutoWorks
                 myTree = g_SubTree
             Else
                 myTree = g_Tree
-            End If
-            If g_TreeRead Is Nothing Then
-                myTreeList = g_TreeList
-            Else
-                myTreeList = g_TreeRead
             End If
 
             ' When rows are matched to tree entries (g_Current False), a tree is required. Without
@@ -81,7 +76,7 @@ Partial Public Class AutoWorks
 
             Err = StartRow
             Dim ActConfMgr As ConfigurationManager
-            Dim ConfName As String, Negative As String, strConfName2 As String
+            Dim TargetDocName As String, TargetConfName As String, ActiveConfName As String
             Dim swModelDocExt As ModelDocExtension
             Dim swSelMgr As SelectionMgr
             Dim bRet As Boolean
@@ -143,9 +138,9 @@ Partial Public Class AutoWorks
                             ' of that row is the expected document and column 3 the expected
                             ' configuration.
                             intProdNo = GetRightStr(ThisEDMID, ".", 1)
-                            ConfName = myTree(intProdNo, 1)
-                            Negative = myTree(intProdNo, 3)
-                            strConfName2 = ActConfMgr.ActiveConfiguration.Name
+                            TargetDocName = myTree(intProdNo, Info_Path)
+                            TargetConfName = myTree(intProdNo, Info_Cfg)
+                            ActiveConfName = ActConfMgr.ActiveConfiguration.Name
 
                             If g_AutoClose = True Then
                                 Err = "D2-" & i
@@ -153,7 +148,7 @@ Partial Public Class AutoWorks
                                 ' expected document and configuration are active, or the sub file
                                 ' or assembly file is reached. Rebuilding before closing keeps
                                 ' each document's edits.
-                                While (ThisDocName <> ConfName Or strConfName2 <> Negative) And ThisDocName <> g_SubFile And ThisDocName <> g_AsmFile
+                                While (ThisDocName <> TargetDocName Or ActiveConfName <> TargetConfName) And ThisDocName <> g_SubFile And ThisDocName <> g_AsmFile
                                     swModel.EditRebuild3()
                                     swApp.CloseDoc(ThisDocName)
                                     swModel = swApp.ActiveDoc
@@ -164,7 +159,7 @@ Partial Public Class AutoWorks
                                         Exit Sub
                                     End If
                                     ThisDocName = GetRightStr2(swModel.GetPathName(), "\", 0).ToUpper()
-                                    strConfName2 = swModel.ConfigurationManager.ActiveConfiguration.Name
+                                    ActiveConfName = swModel.ConfigurationManager.ActiveConfiguration.Name
                                 End While
                             Else
                                 Err = "D3-" & i
@@ -180,7 +175,7 @@ Partial Public Class AutoWorks
                             End If
                             '当前文件‘总成文件 不是总成，自动更新全部子零件是不成的。一个文件处理完会关闭的。要在打开文件后指定出处理的文件。不只处理当前的总成，但编辑模式应该只能针对当前的文件（所在总成文件）
                             Err = "D4-" & i
-                            If ThisDocName <> ConfName Or strConfName2 <> Negative Then
+                            If ThisDocName <> TargetDocName Or ActiveConfName <> TargetConfName Then
                                 If ThisDocName = g_AsmFile Then
                                     '处理模式
                                     Err = "D5-" & i
@@ -190,7 +185,7 @@ Partial Public Class AutoWorks
                                         ' Instance markers are cut out of the path.
                                         ' "C:\A.SLDASM<1>\B.SLDPRT<2>" becomes
                                         ' "C:\A.SLDASM\B.SLDPRT<2>".
-                                        expression = Regex.Replace(expression, "<.*?>\\", "\").ToString
+                                        expression = Regex.Replace(expression, "<.*?>\\", "\")
                                         expression = GetLeftStr(expression, "<", 1)
                                         g_thisDoc = expression
                                         ' Component selection names separate levels with "/", so
@@ -198,7 +193,7 @@ Partial Public Class AutoWorks
                                         g_thisDoc = Replace(g_thisDoc, "\", "/")
                                         g_thisDoc = DocNameString(g_thisDoc)
                                         '选择组件不需要使用剪切的零件名。g_subFullPath原本也是从列表中的配置文件全路径整理出来的。按零件名选择，可能但不影响所有同名零件的其他特征。只能按零件全路径选择，并且要根据选择到的零件配置来判断是否正是要处理的特征的配置。要选择配置全路径才能避免目录搜索带来的时间消耗。
-                                        swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+                                        swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                                         Dim TopName As String = swModel.GetPathName.ToUpper
                                         If GetRightStr2(TopName, ".", 0).ToUpper = "SLDPRT" Then
                                             swModel = swApp.OpenDoc6(TopName, swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_Silent, "", longstatus, longwarnings)
@@ -217,16 +212,16 @@ Partial Public Class AutoWorks
                             ' In advanced mode the component is opened from the assembly by its
                             ' tree path. Otherwise the file is opened from S_TempPath. Parts open
                             ' silently and assemblies open lightweight.
-                            If ThisDocName <> ConfName Then
+                            If ThisDocName <> TargetDocName Then
                                 Err = "D7-" & i
                                 Dim SelName As String
-                                SelName = S_TempPath.Text & "\" & myTree(intProdNo, 1)
+                                SelName = S_TempPath.Text & "\" & myTree(intProdNo, Info_Path)
                                 If g_AdvMode Then
-                                    SelName = GetLeftStr(myTree(intProdNo, 0), "<", 1)
+                                    SelName = GetLeftStr(myTree(intProdNo, Info_Comp), "<", 1)
                                     SelName = Replace(SelName, "\", "/")
                                     SelName = DocNameString(SelName)
                                     '选择组件不需要使用剪切的零件名。g_subFullPath原本也是从列表中的配置文件全路径整理出来的。按零件名选择，可能但不影响所有同名零件的其他特征。只能按零件全路径选择，并且要根据选择到的零件配置来判断是否正是要处理的特征的配置。要选择配置全路径才能避免目录搜索带来的时间消耗。
-                                    swModel.Extension.SelectByID2(SelName, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+                                    swModel.Extension.SelectByID2(SelName, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
 
                                     CObj(swModel).OpenCompFile()
                                     swModel = swApp.ActiveDoc
@@ -258,9 +253,9 @@ Partial Public Class AutoWorks
                         '不选择当前打开的文件
                         ActConfMgr = swModel.ConfigurationManager
                         ' Product mode always takes tree row 0.
-                        ConfName = myTree(0, 1)
-                        Negative = myTree(0, 3)
-                        strConfName2 = ActConfMgr.ActiveConfiguration.Name
+                        TargetDocName = myTree(0, Info_Path)
+                        TargetConfName = myTree(0, Info_Cfg)
+                        ActiveConfName = ActConfMgr.ActiveConfiguration.Name
 
                     End If
 
@@ -288,7 +283,7 @@ Partial Public Class AutoWorks
 
                         swModelDocExt = swModel.Extension
                         swSelMgr = swModel.SelectionManager
-                        bRet = swModelDocExt.SelectByID2(DataView.Rows(i).Cells(2).Value, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, 0)
+                        bRet = swModelDocExt.SelectByID2(DataView.Rows(i).Cells(2).Value, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
 
                         swFeat = swSelMgr.GetSelectedObject6(1, -1)
 
@@ -348,7 +343,7 @@ Partial Public Class AutoWorks
                             swSketch = GetSketchName(swFeat.GetParents())
                             ' Grid coordinates are divided by g_Unit to get model units. For
                             ' example, with a g_Unit of 1000, a value of 25 becomes 0.025.
-                            swModel.Extension.SelectByID2("Point9999@" & swSketch, "EXTSKETCHPOINT", AxisPoint(0) / g_Unit, AxisPoint(1) / g_Unit, AxisPoint(2) / g_Unit, False, 0, Nothing, 0)
+                            swModel.Extension.SelectByID2("Point9999@" & swSketch, "EXTSKETCHPOINT", AxisPoint(0) / g_Unit, AxisPoint(1) / g_Unit, AxisPoint(2) / g_Unit, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             swSketchPoint = swSelMgr.GetSelectedObject6(1, 0)
                             If Not swSketchPoint Is Nothing Then
                                 swGroups.LocateProfilePoint = swSketchPoint
@@ -356,8 +351,8 @@ Partial Public Class AutoWorks
                             bRet = swFeat.ModifyDefinition(swStructMemberFeatData, swModel, Nothing)
                         Next
 
-                        ' intSupNo counts changed values. Each tagged row counts once.
-                        intSupNo = intSupNo + 1
+                        ' intValueNo counts changed values. Each tagged row counts once.
+                        intValueNo = intValueNo + 1
                         '钣金操作
                     ElseIf G_RegEdition(2) And Strings.Left(DataView.Rows(i).Cells(1).Value, 3) = "[SM" Then
                         '钣金属性
@@ -366,7 +361,7 @@ Partial Public Class AutoWorks
                         Dim swBaseFeature As SolidWorks.Interop.sldworks.Component = Nothing
                         swModelDocExt = swModel.Extension
                         swSelMgr = swModel.SelectionManager
-                        bRet = swModelDocExt.SelectByID2(DataView.Rows(i).Cells(2).Value, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, 0)
+                        bRet = swModelDocExt.SelectByID2(DataView.Rows(i).Cells(2).Value, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                         swFeat = swSelMgr.GetSelectedObject6(1, -1)
                         swSheetMetalFeatData = swFeat.GetDefinition
                         swCustomBendAllowance = swSheetMetalFeatData.GetCustomBendAllowance()
@@ -445,7 +440,7 @@ Partial Public Class AutoWorks
 
                         bRet = swFeat.ModifyDefinition(swSheetMetalFeatData, swModel, swBaseFeature)
 
-                        intSupNo = intSupNo + 1
+                        intValueNo = intValueNo + 1
                     ElseIf G_RegEdition(2) And DataView.Rows(i).Cells(1).Value = "[PTN.SKIP]" Then
                         '1、添加零件编号，选中要跳过的零件编号。
                         Err = "P-" & i
@@ -490,9 +485,9 @@ Partial Public Class AutoWorks
                             ' ignored here.
                             swDim = swModel.Parameter(ThisDimName)
                             swDim.Value = Val(DataView.Rows(i).Cells(4).Value)
-                            bRet = swModel.Extension.SelectByID2(DataView.Rows(i).Cells(2).Value, "DIMENSION", 0, 0, 0, False, 0, Nothing, 0)
+                            bRet = swModel.Extension.SelectByID2(DataView.Rows(i).Cells(2).Value, "DIMENSION", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             bRet = swModel.EditDimensionProperties2(2, TolerArr(1), TolerArr(2), "", "", False, 4, 4, True, 12, 12, "", "", True, "", "", False)
-                            intSupNo = intSupNo + 1
+                            intValueNo = intValueNo + 1
                         End If
                     End If
                 End If
@@ -512,10 +507,10 @@ Partial Public Class AutoWorks
                     If DataView.Rows(i).Cells(4).Value.ToUpper = "S" Then
                         Err = "S-" & i
                         '1、压缩，选中要压缩的名称，选择状态栏中可能的状态类型为压缩状态。
-                        bRet = swModel.Extension.SelectByID2((TopName), "", 0, 0, 0, False, 0, Nothing, 0)
+                        bRet = swModel.Extension.SelectByID2((TopName), "", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                         For j As Integer = 0 To UBound(g_swSelectType)
                             '使用默认是特征类型压缩
-                            bRet = swModel.Extension.SelectByID2((TopName), g_swSelectType(j), 0, 0, 0, False, 0, Nothing, 0)
+                            bRet = swModel.Extension.SelectByID2((TopName), g_swSelectType(j), 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             If bRet Then
                                 intSuppressNo = intSuppressNo + 1
                                 Exit For
@@ -528,12 +523,12 @@ Partial Public Class AutoWorks
                     If DataView.Rows(i).Cells(1).Value.ToUpper = "[SPR]" Then
                         If DataView.Rows(i).Cells(4).Value.ToUpper <> "S" Then
                             '2、解除压缩，选择名称，选择状态栏中可能的状态类型为解除压缩状态。
-                            bRet = swModel.Extension.SelectByID2((TopName), "", 0, 0, 0, False, 0, Nothing, 0)
+                            bRet = swModel.Extension.SelectByID2((TopName), "", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             ' The unsuppress search starts at index 1, so g_swSelectType(0) is
                             ' tried only by the suppress path.
                             For j As Integer = 1 To UBound(g_swSelectType)
                                 '解除压缩选择时不用类型选择
-                                bRet = swModel.Extension.SelectByID2((TopName), g_swSelectType(j), 0, 0, 0, False, 0, Nothing, 0)
+                                bRet = swModel.Extension.SelectByID2((TopName), g_swSelectType(j), 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                                 If bRet Then
                                     Exit For
                                 End If
@@ -550,7 +545,7 @@ Partial Public Class AutoWorks
                         If DataView.Rows(i).Cells(4).Value.ToUpper = "1" Or DataView.Rows(i).Cells(4).Value.ToUpper = "S" Then
                             '3、压缩阵列所有实例，选择名称，选择状态栏中可能的状态类型为阵列特征类型。
                             Err = "PS-" & i
-                            bRet = swModel.Extension.SelectByID2((TopName), "BODYFEATURE", 0, 0, 0, False, 0, Nothing, 0)
+                            bRet = swModel.Extension.SelectByID2((TopName), "BODYFEATURE", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             If bRet Then
                                 swModel.EditSuppress2()
                                 intSuppressNo = intSuppressNo + 1
@@ -559,7 +554,7 @@ Partial Public Class AutoWorks
                         Else
                             Err = "PU-" & i
                             '4、解除压缩阵列所有实例，选择名称，选择状态栏中可能的状态类型为阵列特征类型。
-                            bRet = swModel.Extension.SelectByID2((TopName), "BODYFEATURE", 0, 0, 0, False, 0, Nothing, 0)
+                            bRet = swModel.Extension.SelectByID2((TopName), "BODYFEATURE", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             If bRet Then
                                 swModel.EditUnsuppress2()
                                 intSuppressNo = intSuppressNo + 1
@@ -573,7 +568,7 @@ Partial Public Class AutoWorks
                         Err = "P-" & i
                         'PatternN.1 则在该阵列特征上操作。S只是阵列特征的一种操作类型。而套件，如果不PatternN.S则不压缩其他零件，套件。
                         If InStr(TopName.ToUpper, "PATTERN") Or InStr(TopName.ToUpper, "阵列") Then
-                            bRet = swModel.Extension.SelectByID2(TopName, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, 0)
+                            bRet = swModel.Extension.SelectByID2(TopName, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             If bRet Then
                                 swModel.EditSuppress2()
                                 intSuppressNo = intSuppressNo + 1
@@ -587,7 +582,7 @@ Partial Public Class AutoWorks
                     ' Val reads the leading digits and returns 0 for text.
                     If Not nRetVal Then
                         swDim.Value = Val(DataView.Rows(i).Cells(4).Value)
-                        intSupNo = intSupNo + 1
+                        intValueNo = intValueNo + 1
                     End If
 
                 End If
@@ -626,10 +621,10 @@ Partial Public Class AutoWorks
                 MsgBox("更新模型尺寸时，模型关闭，导致出错-" & Err)
             End If
             If Not silence Then
-                If intSupNo > 0 Then
-                    msgStr = "修改了【" & intSupNo & "】个参数值。" & vbCrLf & "压缩了【" & intSuppressNo & "】个草图/特征。"
+                If intValueNo > 0 Then
+                    msgStr = "修改了【" & intValueNo & "】个参数值。" & vbCrLf & "压缩了【" & intSuppressNo & "】个草图/特征。"
                     msgStr = GetLanguage(msgStr, "MSG001058")
-                    msgStr = Replace(msgStr, "$#1#$", intSupNo)
+                    msgStr = Replace(msgStr, "$#1#$", intValueNo)
                     msgStr = Replace(msgStr, "$#2#$", intSuppressNo)
                     MsgBox(msgStr)
                 ElseIf PartChange Then

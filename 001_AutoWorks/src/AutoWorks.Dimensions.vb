@@ -30,37 +30,37 @@ Partial Public Class AutoWorks
             ' 从树节点获取的模型
             Dim selectPart As String = ""
 
-            Dim treeview_Temp3 As TreeView
-            Dim stringArray_Temp3(,) As String
+            Dim tv As TreeView
+            Dim tree(,) As String
 
             If ShowSubTree.Checked = True Then
-                treeview_Temp3 = TreeViewSubTree
-                stringArray_Temp3 = g_SubTree
+                tv = TreeViewSubTree
+                tree = g_SubTree
             Else
-                treeview_Temp3 = TreeViewTree
-                stringArray_Temp3 = g_Tree
+                tv = TreeViewTree
+                tree = g_Tree
             End If
 
             thisModel = GetRightStr2(swModel.GetPathName(), "\", 0).ToUpper()
-            If treeview_Temp3.Nodes.Count > 0 Then
-                If stringArray_Temp3 Is Nothing Then
+            If tv.Nodes.Count > 0 Then
+                If tree Is Nothing Then
                     Exit Sub
                 End If
 
                 ' 选中的节点不为空
-                If treeview_Temp3.SelectedNode IsNot Nothing Then
-                    selNode = treeview_Temp3.SelectedNode.FullPath
+                If tv.SelectedNode IsNot Nothing Then
+                    selNode = tv.SelectedNode.FullPath
                     ' Strips every "<...>\" instance marker, so "TOP<1>\SUB<1>\PART<2>" becomes
                     ' "TOP\SUB\PART<2>". Only the last segment keeps its marker, and the tree
                     ' arrays hold paths in this form.
-                    selNode = Regex.Replace(selNode, "<.*?>\\", "\").ToString
+                    selNode = Regex.Replace(selNode, "<.*?>\\", "\")
                     selectPart = GetLeftStr(selNode, "<", 1)
                     ' 0.  获取文件所对应的配置信息  得到 文件在树中对应的行
-                    For i As Integer = 0 To UBound(stringArray_Temp3)
+                    For i As Integer = 0 To UBound(tree)
                         ' Only the first matching row is used. If none matches, selIndex stays -1
                         ' and ConfigName keeps its previous text.
-                        If selNode = stringArray_Temp3(i, 0) Then
-                            ConfigName.Text = stringArray_Temp3(i, 3)
+                        If selNode = tree(i, Info_Comp) Then
+                            ConfigName.Text = tree(i, Info_Cfg)
                             ' 得到当前树节点的文件选择号
                             selIndex = i
                             Exit For
@@ -69,7 +69,7 @@ Partial Public Class AutoWorks
                     ' 如果树上选定的文件与现在SW 中打开的不是一个文件
                     If GetLeftStr2(thisModel, ".", 0) <> GetLeftStr2(GetRightStr2(selectPart, "\", 0), "-", 0).ToUpper() Then
                         ' This document
-                        If thisModel = GetLeftStr(treeview_Temp3.Nodes(0).Text, "<", 1) & ".SLDASM" Then
+                        If thisModel = GetLeftStr(tv.Nodes(0).Text, "<", 1) & ".SLDASM" Then
                             ' 如果SW 中打开的文件 = 组件 则认为操作的是组件里的零件
                             g_thisDoc = selectPart
                             ' The path is converted to forward slashes before DocNameString builds
@@ -78,7 +78,7 @@ Partial Public Class AutoWorks
                             g_thisDoc = DocNameString(g_thisDoc)
                             ' Append is False, so this selection replaces any earlier one before
                             ' OpenCompFile acts on it.
-                            swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+                            swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                             swModel.OpenCompFile
                         Else
                             msgStr = "当前打开的模型与左侧结构树中选中模型不同，请选择操作：" & vbCrLf &
@@ -112,13 +112,13 @@ Partial Public Class AutoWorks
                                     If ShowSubTree.Checked = True Then
                                         If thisModel = g_AsmFile Then
                                             Dim subDoc As String = g_subFullPath
-                                            subDoc = Regex.Replace(subDoc, "<.*?>\\", "\").ToString
+                                            subDoc = Regex.Replace(subDoc, "<.*?>\\", "\")
                                             subDoc = GetLeftStr(subDoc, "<", 1)
                                             g_thisDoc = subDoc
                                             ' This document
                                             g_thisDoc = Replace(g_thisDoc, "\", "/")
                                             g_thisDoc = DocNameString(g_thisDoc)
-                                            swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+                                            swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                                             swModel.OpenCompFile
                                             swModel = swApp.ActiveDoc
                                         End If
@@ -128,7 +128,7 @@ Partial Public Class AutoWorks
                                     g_thisDoc = selectPart
                                     g_thisDoc = Replace(g_thisDoc, "\", "/")
                                     g_thisDoc = DocNameString(g_thisDoc)
-                                    swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+                                    swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
                                     swModel.OpenCompFile
                                     ' Skips the property read below. The dimensions are still
                                     ' collected from swModel.
@@ -157,7 +157,7 @@ Partial Public Class AutoWorks
                 ' 自定义属性
                 Dim swCustProp As CustomPropertyManager
                 Dim swCfgMgr As SolidWorks.Interop.sldworks.ConfigurationManager
-                Dim StrText As String
+                Dim cfgName As String
                 Dim strval As String = ""
                 Dim strVal0 As String = ""
 
@@ -175,8 +175,8 @@ Partial Public Class AutoWorks
 
                 ' This document
                 swCfgMgr = swModel.ConfigurationManager
-                StrText = swCfgMgr.ActiveConfiguration.Name
-                swCustProp = swModel.Extension.CustomPropertyManager(StrText)
+                cfgName = swCfgMgr.ActiveConfiguration.Name
+                swCustProp = swModel.Extension.CustomPropertyManager(cfgName)
                 ' Get2 returns the raw value in the second argument and the resolved value in the
                 ' third. Only the resolved value is kept.
                 swCustProp.Get2(NaStr, strval, NaVal)     ' 名称
@@ -204,20 +204,20 @@ Partial Public Class AutoWorks
                 End If
 
                 g_CurrentDoc = swModel.GetPathName
-                g_CurrentDocCfg = StrText
+                g_CurrentDocCfg = cfgName
                 ' This stores the property name from S_Name, not its value.
                 g_CurrentDocPropName = NaStr
 
                 DataGridViewFiles3.Rows.Clear()
                 DataGridViewFiles3.Rows.Add("-1")
                 DataGridViewFiles3.Rows(0).Cells(1).Value = thisModel
-                DataGridViewFiles3.Rows(0).Cells(2).Value = StrText
+                DataGridViewFiles3.Rows(0).Cells(2).Value = cfgName
                 DataGridViewFiles3.Rows(0).Cells(3).Value = NaVal
                 DataGridViewFiles3.Rows(0).Cells(4).Value = NoVal
                 DataGridViewFiles3.Rows(0).Cells(5).Value = TyVal
                 DataGridViewFiles3.Rows(0).Cells(6).Value = MAVal
 
-                ConfigName.Text = StrText
+                ConfigName.Text = cfgName
             End If
 
             ' 将模型中尺寸信息存入数组中
@@ -284,8 +284,8 @@ Partial Public Class AutoWorks
             If G_RegEdition(3) = False Then
                 G_SksInfo = "当前版本不支持管理功能。"
                 G_SksInfo = GetLanguage(G_SksInfo, "MSG001148")
-                Dim refPath As New MelvoViaSoft()
-                refPath.ShowDialog()
+                Dim editionForm As New MelvoViaSoft()
+                editionForm.ShowDialog()
                 Exit Sub
             End If
 

@@ -146,11 +146,11 @@ Partial Public Class AutoWorks
         End If
 
         g_subFullPath = TreeViewTree.SelectedNode.FullPath
-        g_thisDoc = Regex.Replace(g_subFullPath, "<.*?>\\", "\").ToString
+        g_thisDoc = Regex.Replace(g_subFullPath, "<.*?>\\", "\")
         g_thisDoc = GetLeftStr(g_thisDoc, "<", 1)
         g_thisDoc = Replace(g_thisDoc, "\", "/")
         g_thisDoc = DocNameString(g_thisDoc)
-        swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+        swModel.Extension.SelectByID2(g_thisDoc, "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
         swModel.OpenCompFile()
 
         g_Top = False

@@ -36,9 +36,9 @@ Partial Public Class AutoWorks
         Dim excelBookP As Microsoft.Office.Interop.Excel.Workbook = Nothing
         Dim excelSheetP As Microsoft.Office.Interop.Excel.Worksheet = Nothing
 
-        Dim maxSub As Integer, startRow As Integer, startCol As Integer
+        Dim paraSheetIndex As Integer, startRow As Integer, startCol As Integer
 
-        maxSub = Val(S_SheetPara.Text)
+        paraSheetIndex = Val(S_SheetPara.Text)
         startRow = Val(S_ParaRow.Text)
         startCol = Val(S_ParaCol.Text)
 
@@ -84,8 +84,8 @@ Partial Public Class AutoWorks
                                                 Missing.Value, Missing.Value, Missing.Value, Missing.Value, _
                                                 Missing.Value, Missing.Value, Missing.Value)
 
-            ' maxSub is the 1-based sheet index taken from S_SheetPara.
-            excelSheetP = excelBookP.Worksheets.Item(maxSub)
+            ' paraSheetIndex is the 1-based sheet index taken from S_SheetPara.
+            excelSheetP = excelBookP.Worksheets.Item(paraSheetIndex)
 
             Dim reNo As Integer
             For reNo = 0 To DataGridViewProd1.Rows.Count - 1
@@ -203,20 +203,20 @@ Partial Public Class AutoWorks
             Dim newList(,) As String
             Dim newSubList(,) As String
 
-            Dim DimArray(,) As String
+            Dim TreeArray(,) As String
             ' ShowSubTree chooses the second-level tree instead of the full product tree.
             If ShowSubTree.Checked = True Then
-                DimArray = g_SubTree
+                TreeArray = g_SubTree
             Else
-                DimArray = g_Tree
+                TreeArray = g_Tree
             End If
-            If DimArray Is Nothing Then Exit Sub
+            If TreeArray Is Nothing Then Exit Sub
 
             Dim I1 As Integer
 
             ' Sized like the tree so that newList row I1 matches tree row I1. Rows that fail the
             ' filter stay Nothing.
-            ReDim newList(UBound(DimArray), 4)
+            ReDim newList(UBound(TreeArray), 4)
 
             Dim statusValue As String
             statusValue = GetLanguage("1-自动更新", "STR001010")
@@ -224,24 +224,24 @@ Partial Public Class AutoWorks
             Dim markValue As String, prtMark As String, sldMark As String
             prtMark = GetLanguage("<零件图>", "STR001016")
             sldMark = GetLanguage("<装配图>", "STR001017")
-            For I1 = 0 To UBound(DimArray)
+            For I1 = 0 To UBound(TreeArray)
                 ' No drawing is listed for rows with 虚 in column 5, rows with no model path in
                 ' column 6, or rows whose .SLDDRW file is not on disk.
-                If InStr(DimArray(I1, 5), "虚") = 0 And DimArray(I1, 6) <> "" Then
+                If InStr(TreeArray(I1, Info_Note), "虚") = 0 And TreeArray(I1, Just_Path) <> "" Then
                     Dim drwName As String
-                    drwName = GetLeftStr2(DimArray(I1, 6), ".", 0)
+                    drwName = GetLeftStr2(TreeArray(I1, Just_Path), ".", 0)
                     drwName = drwName + ".SLDDRW"
                     If Dir(drwName, FileAttribute.Normal) <> "" Then
                         markValue = prtMark
                         ' The assembly mark is used when the model path ends in .SLDASM, in any
                         ' letter case. Everything else is marked as a part drawing.
-                        If Microsoft.VisualBasic.Strings.Right(DimArray(I1, 6), 7).ToUpper = ".SLDASM" Then
+                        If Microsoft.VisualBasic.Strings.Right(TreeArray(I1, Just_Path), 7).ToUpper = ".SLDASM" Then
                             markValue = sldMark
                         End If
                         newList(I1, 0) = markValue
-                        newList(I1, 1) = GetLeftStr2(DimArray(I1, 1), ".", 0)
+                        newList(I1, 1) = GetLeftStr2(TreeArray(I1, Info_Path), ".", 0)
                         newList(I1, 2) = drwName
-                        newList(I1, 3) = DimArray(I1, 7)
+                        newList(I1, 3) = TreeArray(I1, 7)
                         newList(I1, 4) = statusValue
                         Current = Current + 1
                     End If
@@ -288,8 +288,8 @@ Partial Public Class AutoWorks
                 ' still count as matches.
                 For upIndex = 0 To UBound(prodList)
                     ckFlag = True
-                    For newIndex = 0 To UBound(DimArray)
-                        If GetLeftStr2(prodList(upIndex, 2), ".", 0).ToUpper = GetLeftStr2(DimArray(newIndex, 6), ".", 0).ToUpper Then
+                    For newIndex = 0 To UBound(TreeArray)
+                        If GetLeftStr2(prodList(upIndex, 2), ".", 0).ToUpper = GetLeftStr2(TreeArray(newIndex, Just_Path), ".", 0).ToUpper Then
                             ckFlag = False
                             Exit For
                         End If
@@ -365,7 +365,7 @@ Partial Public Class AutoWorks
             '
             swModel = Me.swModel
             If swModel Is Nothing Then Return RetValue
-            swModel.Extension.SelectByID2(PatternName, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, 0)
+            swModel.Extension.SelectByID2(PatternName, "BODYFEATURE", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
 
             swSelMgr = swModel.SelectionManager
 
@@ -473,23 +473,21 @@ Partial Public Class AutoWorks
                 Next i
             End If
 
-            Dim srcName As String, dstName As String, dstPath As String
+            Dim tplName As String, dstPath As String
             For Each List_row As DataGridViewRow In DrwRows(SelOnly)
                 dstPath = List_row.Cells(2).Value '结构树，图纸文件路径
-                srcName = GetLeftStr2(dstPath, "\", 0) + "\"
-                dstName = GetRightStr2(dstPath, "\", 0)
-                dstName = GetLeftStr2(dstName, ".", 0)
+                tplName = GetRightStr2(dstPath, "\", 0)
+                tplName = GetLeftStr2(tplName, ".", 0)
                 ' The template name is the row's drawing name, as GetRightStr2 and GetLeftStr2
                 ' take it from column 2, followed by g_NewDrwName and .SLDDRW.
-                dstName = dstName + g_NewDrwName + ".SLDDRW"
-                srcName += dstName
+                tplName = tplName + g_NewDrwName + ".SLDDRW"
 
-                ' dstName now holds the template's full path, or "" when none was found.
-                dstName = CheckFileInPath(folderList, dstName)
-                If dstName <> "" Then
+                ' tplName now holds the template's full path, or "" when none was found.
+                tplName = CheckFileInPath(folderList, tplName)
+                If tplName <> "" Then
                     ' Overwrites the drawing at the column 2 path. Rows with no template are left
                     ' as they are.
-                    System.IO.File.Copy(dstName, dstPath, True)
+                    System.IO.File.Copy(tplName, dstPath, True)
                 End If
             Next List_row
         Catch ex As Exception

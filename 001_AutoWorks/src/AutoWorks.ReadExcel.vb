@@ -92,9 +92,9 @@ Partial Public Class AutoWorks
             If g_ProdPrt Then
                 ' In product mode, row 0 of g_Tree is taken from the first sheet row, so the name
                 ' check below compares values from the same cell.
-                g_Tree(0, 0) = newWS.Cells(RowIndex + 3, 2).Value
-                g_Tree(0, 1) = newWS.Cells(RowIndex + 3, 3).Value
-                g_Tree(0, 3) = newWS.Cells(RowIndex + 3, 5).Value
+                g_Tree(0, Info_Comp) = newWS.Cells(RowIndex + 3, 2).Value
+                g_Tree(0, Info_Path) = newWS.Cells(RowIndex + 3, 3).Value
+                g_Tree(0, Info_Cfg) = newWS.Cells(RowIndex + 3, 5).Value
                 g_Tree(0, 7) = newWS.Cells(RowIndex + 3, 9).Value
                 g_Tree(0, 8) = newWS.Cells(RowIndex + 3, 10).Value
                 g_Tree(0, 9) = newWS.Cells(RowIndex + 3, 11).Value
@@ -104,9 +104,9 @@ Partial Public Class AutoWorks
             Err = 1
             ' i is 0 here, so this compares the first tree row. A mismatch with the main assembly
             ' falls back to the sub-assembly and switches to sub-tree display.
-            If GetLeftStr(g_Tree(0, 0), "<", 1).ToUpper <> newWS.Cells(RowIndex + 3 + i, 2).Value.ToUpper Then
+            If GetLeftStr(g_Tree(0, Info_Comp), "<", 1).ToUpper <> newWS.Cells(RowIndex + 3 + i, 2).Value.ToUpper Then
                 If g_SubTree IsNot Nothing Then
-                    If GetLeftStr(g_SubTree(0, 0), "<", 1).ToUpper <> newWS.Cells(RowIndex + 3 + i, 2).Value.ToUpper Then
+                    If GetLeftStr(g_SubTree(0, Info_Comp), "<", 1).ToUpper <> newWS.Cells(RowIndex + 3 + i, 2).Value.ToUpper Then
                         msgStr = "Excel文件中的总成文件与当前总装及子装文件不匹配，请检查并重新匹配。"
                         msgStr = GetLanguage(msgStr, "MSG001069")
                         MsgBox(msgStr)
@@ -141,7 +141,7 @@ Partial Public Class AutoWorks
             Err = 2
             ' This runs after the sub-assembly check, so a match with the main assembly wins and
             ' turns sub-tree display off.
-            If GetLeftStr(g_Tree(0, 0), "<", 1).ToUpper = newWS.Cells(RowIndex + 3 + i, 2).Value.ToUpper Then
+            If GetLeftStr(g_Tree(0, Info_Comp), "<", 1).ToUpper = newWS.Cells(RowIndex + 3 + i, 2).Value.ToUpper Then
                 g_SubRead = True
                 ShowSubTree.Checked = False
             End If
@@ -289,7 +289,7 @@ Partial Public Class AutoWorks
                         ' matches, ignoring case, after cutting at "<" and "-". Repeated names are
                         ' therefore paired in order. Unmatched sheet rows keep an empty index and
                         ' get no dimension table.
-                        If Tree(0, v) = "" And GetLeftStr2(GetLeftStr(tree_List(i, 0), "<", 0), "-", 0).ToUpper = GetLeftStr2(Tree(1, v), "-", 0).ToUpper Then
+                        If Tree(0, v) = "" And GetLeftStr2(GetLeftStr(tree_List(i, Info_Comp), "<", 0), "-", 0).ToUpper = GetLeftStr2(Tree(1, v), "-", 0).ToUpper Then
                             Tree(0, v) = i
                             Exit For
                         End If
@@ -311,28 +311,28 @@ Partial Public Class AutoWorks
             Dim DigitsCount As Integer = Val(S_Digits.Text)
             ' A blank or zero setting falls back to 2 decimals.
             If DigitsCount = 0 Then DigitsCount = 2
-            Dim addParaValue As Boolean = False
+            Dim skipParas As Boolean = False
             For calcu = 0 To UBound(Tree, 2)
-                addParaValue = False
+                skipParas = False
                 ' Dimensions are skipped for rows flagged "Y". From the third row on, they are
                 ' also skipped for rows whose name begins with the name of a "Y" row at index 1 or
                 ' later.
                 If Tree(5, calcu) = "Y" Then
-                    addParaValue = True
+                    skipParas = True
                 Else
                     If calcu > 1 Then
                         Dim k As Integer
                         For k = 1 To calcu
                             If Tree(5, k) = "Y" Then
                                 If InStr(Tree(1, calcu), Tree(1, k)) = 1 Then
-                                    addParaValue = True
+                                    skipParas = True
                                     Exit For
                                 End If
                             End If
                         Next
                     End If
                 End If
-                If addParaValue = False And Tree(0, calcu) <> "" And Tree(TreeFloorCol, calcu) <> "" Then
+                If skipParas = False And Tree(0, calcu) <> "" And Tree(TreeFloorCol, calcu) <> "" Then
                     Dim rowNo As Integer = 0
                     ' The component's dimension table starts at sheet row RowIndex + 5, in the
                     ' column given by field 11: name, value and two more columns. It ends at the

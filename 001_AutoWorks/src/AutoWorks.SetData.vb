@@ -25,8 +25,8 @@ Partial Public Class AutoWorks
                     If G_RegEdition(3) = False Then
                         G_SksInfo = "当前版本不支持管理功能。"
                         G_SksInfo = GetLanguage(G_SksInfo, "MSG001148")
-                        Dim refPath As New MelvoViaSoft()
-                        refPath.ShowDialog()
+                        Dim editionForm As New MelvoViaSoft()
+                        editionForm.ShowDialog()
                         Exit Sub
                     End If
                     Call WriteExcel()
@@ -112,7 +112,7 @@ Partial Public Class AutoWorks
     ''' 按层级路径（"TOP\SUB-1\PART-1"）在 swModel 中选中组件并返回；没有时为 Nothing。
     ''' </summary>
     Private Function SelectComp(ByVal CompPath As String) As Component2
-        swModel.Extension.SelectByID2(DocNameString(Replace(CompPath & "", "\", "/")), "COMPONENT", 0, 0, 0, False, 0, Nothing, 0)
+        swModel.Extension.SelectByID2(DocNameString(Replace(CompPath & "", "\", "/")), "COMPONENT", 0, 0, 0, False, 0, Nothing, swSelectOption_e.swSelectOptionDefault)
         Return swModel.SelectionManager.GetSelectedObject6(1, -1)
     End Function
 

@@ -9,8 +9,6 @@ Imports System.ComponentModel
 Partial Public Class AutoWorks
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-
     Dim g_DMkey As Boolean = False
     Dim g_Unit As Double = 1000
     Dim g_SW_Revision14 As Boolean = True
