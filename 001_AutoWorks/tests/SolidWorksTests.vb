@@ -1,4 +1,5 @@
 Imports SolidWorks.Interop.sldworks
+Imports SolidWorks.Interop.swconst
 
 Public Class SolidWorksTests
     Inherits FormTest
@@ -48,7 +49,7 @@ Public Class SolidWorksTests
         [Call]("ConnectSldWorks", True)
         Dim app As SldWorks = Field("swApp")
         For Each name In {"A", "B"}
-            Dim model = app.OpenDoc6(Dir & "\" & name & ".SLDPRT", 1, 1, "", 0, 0)
+            Dim model = app.OpenDoc6(Dir & "\" & name & ".SLDPRT", swDocumentTypes_e.swDocPART, swOpenDocOptions_e.swOpenDocOptions_Silent, "", 0, 0)
             model.Parameter("D1@Sketch1").SystemValue = 0.25
             Form.DataGridViewProd2.Rows.Add()
             Dim row = Form.DataGridViewProd2.Rows(Form.DataGridViewProd2.Rows.Count - 1 + CInt(Form.DataGridViewProd2.AllowUserToAddRows))

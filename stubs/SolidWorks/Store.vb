@@ -88,7 +88,7 @@ Namespace SolidWorks.Interop.sldworks
         Friend Function ReadFile(p As String) As ModelDoc2
             Dim k = KindOf(p), f = DiskPath(p)
             If k = 0 OrElse Not File.Exists(f) Then Return Nothing
-            Dim d As ModelDoc2 = If(k = 2, New AssemblyDoc(), New ModelDoc2())
+            Dim d As ModelDoc2 = If(k = swconst.swDocumentTypes_e.swDocASSEMBLY, New AssemblyDoc(), New ModelDoc2())
             d.FilePath = p : d.Kind = k
             Dim sec = "", feat As Feature = Nothing, comp As CompRec = Nothing, bag As Dictionary(Of String, String) = Nothing
             For Each raw In File.ReadAllLines(f)
